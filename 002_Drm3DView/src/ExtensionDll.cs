@@ -1,0 +1,40 @@
+using System;
+using System.Xml.Serialization;
+using System.IO;
+
+
+namespace Drm3DView
+{
+    /// <summary>
+    /// Holds the extension module entries read from the settings file; the field names are the XML
+    /// element names, so renaming one breaks existing files.
+    /// </summary>
+    public class ExtensionDll
+    {
+        public DLLInfo InputDll = new DLLInfo();
+        public DLLInfo Draw2DDll = new DLLInfo();
+        public DLLInfo Draw3DDll = new DLLInfo();
+        public DLLInfo FileConvDll = new DLLInfo();
+        public string HelpFile;
+
+        /// <summary>
+        /// Returns false on any failure and leaves obj as it was; the stream stays open if
+        /// deserializing throws.
+        /// </summary>
+        static public bool FileLoad(string filePath, ref ExtensionDll obj)
+        {
+            try
+            {
+                XmlSerializer xmlSerial = new XmlSerializer(typeof(ExtensionDll));
+                FileStream fs = new FileStream(filePath, FileMode.Open);
+                obj = (ExtensionDll)xmlSerial.Deserialize(fs);
+                fs.Close();
+            }
+            catch (Exception)
+            {
+                return false;
+            }
+            return true;
+        }
+    }
+}
