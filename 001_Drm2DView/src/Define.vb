@@ -7,6 +7,8 @@ Module Define
     Public Const PICTURE_PAGE_MAX As Integer = 7
     Public Const PICTURE_PAGE_MARGIN_W As Integer = 4
     Public Const PICTURE_PAGE_MARGIN_H As Integer = 4
+    ' 先頭ページ（サムネイルの最初の枠に出るページ番号）
+    Public Const DEF_COVERPAGE As Integer = 1
 
     ' ピクセル幅
     Public Const PSPX As Integer = 5

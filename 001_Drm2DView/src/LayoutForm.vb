@@ -325,6 +325,8 @@ Public Class LayoutForm
     'スクロールバーの値が変わった時の処理(ページ番号の再設定)
     Private Sub HScrollBar_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HScrollBar.ValueChanged
         Dim cnt As Integer
+        ' Mono raises ValueChanged while InitializeComponent sets Minimum, before Load made the slots.
+        If m_nShape Is Nothing Then Return
 
         If m_nDrawProc IsNot Nothing Then
             '概要データ作図

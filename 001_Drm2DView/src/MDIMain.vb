@@ -63,7 +63,7 @@ Public Class MDIMain
         ' For errs {"A", "B"} the result is the count line, a blank line, "- A", a blank line, "-
         ' B". An empty list gives the header with 0 followed by two line breaks.
         Dim body As String = ""
-        For Each err In errs
+        For Each err As String In errs
             If body.Length > 0 Then
                 body += vbNewLine & vbNewLine
             End If
