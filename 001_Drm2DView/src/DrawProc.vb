@@ -84,6 +84,7 @@ Public Class DrawProc
       Public Hair As Single      '細線の幅
       Public MinText As Double   'これより小さい文字は描かない
       Public FontUnit As GraphicsUnit
+      Public FontScale As Double  '単位数→フォントサイズ
 
       Public Function X(ByVal wx As Double) As Single
          Return CSng(X0 + wx / Scl * K)
@@ -133,6 +134,7 @@ Public Class DrawProc
       m_nView.Hair = 1
       m_nView.MinText = 2
       m_nView.FontUnit = GraphicsUnit.Pixel
+      m_nView.FontScale = 1
    End Sub
 
 #Region "イメージ"
@@ -162,7 +164,9 @@ Public Class DrawProc
          Dim bmp As New Bitmap(m_szThumb.Width, m_szThumb.Height)
          Using g As Graphics = Graphics.FromImage(bmp)
             g.Clear(Color.White)
-            Dim xf As Xform = FitPaper(New RectangleF(0, 0, m_szThumb.Width, m_szThumb.Height), 1, 2, GraphicsUnit.Pixel)
+            Dim xf As Xform = FitPaper(New RectangleF(0, 0, m_szThumb.Width, m_szThumb.Height), 1, 2)
+            xf.FontUnit = GraphicsUnit.Pixel
+            xf.FontScale = 1
             Using pen As New Pen(Color.Silver)
                g.DrawRectangle(pen, PaperRect(xf))
             End Using
@@ -215,19 +219,18 @@ Public Class DrawProc
 #Region "印刷"
    ''' <summary>
    ''' Prints page 'page' fitted into the printable area of g; w and h return that area in mm.
+   ''' The printer's page unit (Display) is 1/100 inch.
    ''' </summary>
    Public Function PrintDraw(ByVal g As Graphics, ByVal page As Integer, ByVal info As PrintSetting, ByRef w As Integer, ByRef h As Integer) As Boolean
-      Dim unit As GraphicsUnit = g.PageUnit
       Dim area As RectangleF = PrintArea(g, info, w, h)
-      Dim xf As Xform = FitPaper(area, 0.1F, 0.3, GraphicsUnit.Millimeter)
+      Dim xf As Xform = PrintXform(FitPaper(area, 0.5F, 1))
       If info IsNot Nothing AndAlso info.bWaku Then
-         Using pen As New Pen(Color.Black, 0.2F)
+         Using pen As New Pen(Color.Black, 0.5F)
             Dim r As RectangleF = PaperRect(xf)
             g.DrawRectangle(pen, r.X, r.Y, r.Width, r.Height)
          End Using
       End If
       RenderElements(g, xf, page, -1)
-      g.PageUnit = unit
       Return True
    End Function
 
@@ -236,11 +239,9 @@ Public Class DrawProc
    ''' area.
    ''' </summary>
    Public Function ObjectPrintDraw(ByVal g As Graphics, ByVal objNo As Integer, ByVal info As PrintSetting, ByRef w As Integer, ByRef h As Integer) As Boolean
-      Dim unit As GraphicsUnit = g.PageUnit
       Dim area As RectangleF = PrintArea(g, info, w, h)
       Dim idx As Integer = objNo - 1
       If idx < 0 Or idx >= m_nFileInc.LyJOUHOUTbl.Count Then
-         g.PageUnit = unit
          Return False
       End If
       Dim ly As FileInc.T_LyJOUHOUTbl = m_nFileInc.LyJOUHOUTbl(idx)
@@ -255,30 +256,34 @@ Public Class DrawProc
       xf.X0 = area.X + area.Width / 2 - (minX + maxX) / 2 * xf.K
       xf.Y0 = area.Y + area.Height / 2 + (minY + maxY) / 2 * xf.K
       xf.Scl = s
-      xf.Hair = 0.1F
-      xf.MinText = 0.3
-      xf.FontUnit = GraphicsUnit.Millimeter
+      xf.Hair = 0.5F
+      xf.MinText = 1
+      PrintXform(xf)
       If info IsNot Nothing AndAlso info.bWaku Then
-         Using pen As New Pen(Color.Black, 0.2F)
+         Using pen As New Pen(Color.Black, 0.5F)
             g.DrawRectangle(pen, area.X, area.Y, area.Width, area.Height)
          End Using
       End If
       RenderElements(g, xf, -1, objNo)
-      g.PageUnit = unit
       Return True
    End Function
 
-   ' 印刷領域（mm単位に切り替えたgの座標）。w, h は領域の幅と高さ(mm)
+   ' 印刷領域（1/100インチ）。w, h は領域の幅と高さ(mm)
    Private Function PrintArea(ByVal g As Graphics, ByVal info As PrintSetting, ByRef w As Integer, ByRef h As Integer) As RectangleF
-      g.PageUnit = GraphicsUnit.Millimeter
       Dim area As RectangleF = g.VisibleClipBounds
       If (area.Width <= 0 Or area.Height <= 0) AndAlso info IsNot Nothing Then
-         ' 用紙サイズは1/100インチ
-         area = New RectangleF(0, 0, info.nWidth * 0.254F, info.nHeight * 0.254F)
+         area = New RectangleF(0, 0, info.nWidth, info.nHeight)
       End If
-      w = CInt(area.Width)
-      h = CInt(area.Height)
+      w = CInt(area.Width * 0.254)
+      h = CInt(area.Height * 0.254)
       Return area
+   End Function
+
+   ' 印刷の文字はポイントで（1/100インチ = 0.72ポイント）
+   Private Shared Function PrintXform(ByVal xf As Xform) As Xform
+      xf.FontUnit = GraphicsUnit.Point
+      xf.FontScale = 0.72
+      Return xf
    End Function
 #End Region
 
@@ -366,7 +371,7 @@ Public Class DrawProc
    End Function
 
    ' 用紙を領域に収める変換
-   Private Function FitPaper(ByVal area As RectangleF, ByVal hair As Single, ByVal minText As Double, ByVal unit As GraphicsUnit) As Xform
+   Private Function FitPaper(ByVal area As RectangleF, ByVal hair As Single, ByVal minText As Double) As Xform
       Dim xf As New Xform()
       xf.K = Max(Min((area.Width - 2 * hair) / PaperW(), (area.Height - 2 * hair) / PaperH()), 0.0001)
       xf.X0 = area.X + (area.Width - PaperW() * xf.K) / 2
@@ -374,7 +379,6 @@ Public Class DrawProc
       xf.Scl = Scl()
       xf.Hair = hair
       xf.MinText = minText
-      xf.FontUnit = unit
       Return xf
    End Function
 
@@ -436,7 +440,7 @@ Public Class DrawProc
       Dim em As Double = r.Prm4 * xf.K
       If text.Length = 0 Or em < xf.MinText Then Return
 
-      Using font As New Font(FONT_NAME, CSng(em), FontStyle.Regular, xf.FontUnit)
+      Using font As New Font(FONT_NAME, CSng(em * xf.FontScale), FontStyle.Regular, xf.FontUnit)
          Using brush As New SolidBrush(TextColor(r))
             Dim state As GraphicsState = g.Save()
             g.TranslateTransform(xf.X(ox + r.Prm1), xf.Y(oy + r.Prm2))
