@@ -771,8 +771,8 @@ Public Class DrawProc
       Dim r As FileInc.T_PrmDrwTbl3 = sel.PtrPrmDrwTbl
       Dim wx As Double = r.Prm1 - oldPrm1
       Dim wy As Double = r.Prm2 - oldPrm2
-      ' 用紙上1mm以内は線上、5mm以内は線に届く端
-      Dim tolOn As Double = 1 * Scl()
+      ' 用紙上2mm以内は線上、5mm以内は線に届く端
+      Dim tolOn As Double = 2 * Scl()
       Dim tolEnd As Double = 5 * Scl()
       For Each x As FileInc.T_PrmDrwTbl3 In GroupRows(r)
          If x Is r Then Continue For
