@@ -41,6 +41,10 @@ namespace WeifenLuo.WinFormsUI.Docking
         public bool CloseButtonVisible { get; set; } = true;
         public DockAreas DockAreas { get; set; } = DockAreas.DockLeft | DockAreas.Document;
 
+        // Kept here only: the panel embeds the content itself, and Mono's MDI window manager
+        // fails when a form leaves an MDI parent again.
+        public new Form MdiParent { get; set; }
+
         // The name written to the layout file for this content; the default is the type name.
         protected virtual string GetPersistString()
         {
@@ -97,6 +101,13 @@ namespace WeifenLuo.WinFormsUI.Docking
         internal void RaiseActivated()
         {
             OnActivated(EventArgs.Empty);
+        }
+
+        internal bool RaiseFormClosing(bool cancel)
+        {
+            var e = new FormClosingEventArgs(CloseReason.MdiFormClosing, cancel);
+            OnFormClosing(e);
+            return e.Cancel;
         }
 
         internal void RaiseDeactivate()

@@ -62,6 +62,25 @@ namespace WeifenLuo.WinFormsUI.Docking
             base.OnSizeChanged(e);
         }
 
+        // Closing the window asks its documents first, as it asks MDI children: one that cancels
+        // leaves the window's FormClosing with Cancel set.
+        protected override void OnParentChanged(EventArgs e)
+        {
+            Form form = Parent as Form;
+            if (form != null)
+            {
+                form.Closing -= CloseDocuments;
+                form.Closing += CloseDocuments;
+            }
+            base.OnParentChanged(e);
+        }
+
+        private void CloseDocuments(object sender, System.ComponentModel.CancelEventArgs e)
+        {
+            foreach (DockContent content in contents.Where(c => c.State == DockState.Document && !c.IsHidden).ToList())
+                e.Cancel = content.RaiseFormClosing(e.Cancel);
+        }
+
         private void UpdateLeftWidth()
         {
             leftArea.Width = (int)Math.Round(dockLeftPortion < 1 ? dockLeftPortion * Width : dockLeftPortion);
@@ -72,8 +91,6 @@ namespace WeifenLuo.WinFormsUI.Docking
             if (!contents.Contains(content))
                 contents.Add(content);
             content.IsHidden = false;
-            if (content.MdiParent != null)
-                content.MdiParent = null;
             content.TopLevel = false;
             content.FormBorderStyle = FormBorderStyle.None;
             content.Dock = DockStyle.Fill;
