@@ -30,6 +30,7 @@ namespace GrapeCity.Win.Editors
         private bool initializing;
         private int selectedIndex = -1;
         private SelectionMode selectionMode = SelectionMode.One;
+        private static readonly Image NoImage = new Bitmap(1, 1);
 
         public GcListBox()
         {
@@ -46,9 +47,13 @@ namespace GrapeCity.Win.Editors
                 if (e.KeyCode == Keys.Space && showCheckBox && grid.CurrentRow != null)
                     Items[grid.CurrentRow.Index].Checked = !Items[grid.CurrentRow.Index].Checked;
             };
-            grid.CurrentCellChanged += (s, e) =>
+            // Only the user selects a row: the grid's own pick of the first row when it is
+            // filled or shown is undone, so the list starts with no selection.
+            grid.SelectionChanged += (s, e) =>
             {
-                int index = grid.CurrentRow == null ? -1 : grid.CurrentRow.Index;
+                if (!grid.Focused && grid.SelectedRows.Count > 0)
+                    grid.ClearSelection();
+                int index = grid.SelectedRows.Count == 0 || selectionMode == SelectionMode.None ? -1 : grid.SelectedRows[0].Index;
                 if (index != selectedIndex && !initializing)
                 {
                     selectedIndex = index;
@@ -56,6 +61,15 @@ namespace GrapeCity.Win.Editors
                 }
             };
             grid.DoubleClick += (s, e) => OnDoubleClick(e);
+            // Mono draws its error image for an empty image cell; an item without image shows none.
+            grid.CellFormatting += (s, e) =>
+            {
+                if (e.Value == null && grid.Columns[e.ColumnIndex] is DataGridViewImageColumn)
+                {
+                    e.Value = NoImage;
+                    e.FormattingApplied = true;
+                }
+            };
         }
 
         public event EventHandler SelectedIndexChanged;
@@ -101,7 +115,7 @@ namespace GrapeCity.Win.Editors
 
         public int SelectedIndex
         {
-            get { return selectionMode == SelectionMode.None ? -1 : selectedIndex; }
+            get { return selectedIndex; }
         }
 
         // The indices of the checked rows, in ascending order.
