@@ -1,0 +1,83 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Starts the main window as the linked program does (its plug-in list, the sample input and the
+''' key in DRAFT_MAN_LINKED_KEY) on a UI thread of its own, and reaches the window's parts.
+''' </summary>
+Friend Class MainWindow
+   Public ReadOnly Main As MDIMain
+
+   Private Sub New(main As MDIMain)
+      Me.Main = main
+   End Sub
+
+   Public Shared Sub Run(body As Action(Of MainWindow))
+      Dim failure As Exception = Nothing
+      Dim t As New Thread(
+         Sub()
+            Try
+               Dim dir = Path.Combine(Path.GetTempPath(), "drm2d-" & Guid.NewGuid().ToString("N"))
+               Directory.CreateDirectory(dir)
+               Dim dll = GetType(BoxStandIn.BoxInputPlugin).Assembly.Location
+               File.WriteAllText(Path.Combine(dir, "ExtensionDll.xml"),
+                  "<ExtensionDll><HelpFile/>" &
+                  "<InputDll><FileName>" & dll & "</FileName><ClassName>BoxStandIn.BoxInputPlugin</ClassName></InputDll>" &
+                  "<Draw2DDll><FileName>" & dll & "</FileName><ClassName>BoxStandIn.BoxDraw2D</ClassName></Draw2DDll>" &
+                  "<Draw3DDll><FileName/><ClassName/></Draw3DDll><FileConvDll><FileName/><ClassName/></FileConvDll></ExtensionDll>")
+               File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "samples", "box-ok.box"), Path.Combine(dir, "box-ok.box"))
+               Environment.SetEnvironmentVariable("DRAFT_MAN_LINKED_KEY", New BoxStandIn.BoxInputPlugin().GetLinkedKey())
+               Directory.SetCurrentDirectory(dir)
+               Dim main As New MDIMain()
+               main.Show()
+               Application.DoEvents()
+               Try
+                  Dim w As New MainWindow(main)
+                  Assert.True(CBool(w.Call("OpenFileInput", Path.Combine(dir, "box-ok.box"))))
+                  body(w)
+               Finally
+                  main.Dispose()
+               End Try
+            Catch ex As Exception
+               failure = ex
+            End Try
+         End Sub)
+      t.SetApartmentState(ApartmentState.STA)
+      t.Start()
+      t.Join()
+      If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+   End Sub
+
+   ' A private member of the program, called the way its own menus and buttons call it.
+   Public Function [Call](name As String, ParamArray args() As Object) As Object
+      Return CallOn(Main, name, args)
+   End Function
+
+   Public Shared Function CallOn(target As Object, name As String, ParamArray args() As Object) As Object
+      Dim m = target.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).
+         First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+      Return m.Invoke(target, args)
+   End Function
+
+   Public ReadOnly Property ToolBar As MainToolBar
+      Get
+         Return CType(GetType(MDIMain).GetField("m_MainToolBar", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main), MainToolBar)
+      End Get
+   End Property
+
+   ' The drawings the program holds (GlobalModule.g_nKouzouFileInc / g_nHaikinFileInc).
+   Public Shared Function Drawing(name As String) As FileInc
+      Return CType(GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule").GetField(name).GetValue(Nothing), FileInc)
+   End Function
+
+   ' A mouse press, move or release on the page canvas of a layout form.
+   Public Shared Sub Mouse(form As LayoutForm, handler As String, x As Integer, y As Integer)
+      CallOn(form, handler, form, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+   End Sub
+
+   ' The canvas point of a drawing element's point (object origin + offset, real mm).
+   Public Shared Function CanvasPoint(dp As DrawProc, f As FileInc, obj As Integer, wx As Double, wy As Double) As Point
+      Dim ly = f.LyJOUHOUTbl(obj - 1)
+      Return New Point(dp.SclChgX((ly.GentenX + wx) / f.RecVol.Scl), dp.SclChgY(f.RecVol.PaperH - (ly.GentenY + wy) / f.RecVol.Scl))
+   End Function
+End Class
