@@ -42,6 +42,11 @@ namespace FarPoint.Win
       internal void ForwardKey(KeyEventArgs e)
       {
          OnKeyDown(e);
+         AfterKey(e);
+      }
+
+      internal void AfterKey(KeyEventArgs e)
+      {
          if (e.KeyCode != Keys.Enter || DroppedDown) return;
          raising = true;
          try

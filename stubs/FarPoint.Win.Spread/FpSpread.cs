@@ -34,11 +34,16 @@ namespace FarPoint.Win.Spread
 
       public override void InitializeEditingControl(int rowIndex, object initialFormattedValue, DataGridViewCellStyle style)
       {
-         base.InitializeEditingControl(rowIndex, initialFormattedValue, style);
-         var text = DataGridView.EditingControl as TextBox;
+         // Not the base: Mono's text cell swaps in an editor of its own.
+         var text = DataGridView.EditingControl as SpreadTextEditor;
          var spread = DataGridView as FpSpread;
-         var type = spread == null ? null : spread.Sheet.GetCellType(rowIndex, ColumnIndex) as CT.TextCellType;
-         if (text != null) text.MaxLength = type != null && type.MaxLength > 0 ? type.MaxLength : 32767;
+         if (text == null || spread == null) return;
+         var type = spread.Sheet.GetCellType(rowIndex, ColumnIndex) as CT.TextCellType;
+         text.EditingControlDataGridView = DataGridView;
+         text.MaxLength = type != null && type.MaxLength > 0 ? type.MaxLength : 32767;
+         text.Text = Convert.ToString(initialFormattedValue);
+         text.ApplyCellStyleToEditingControl(style);
+         text.PrepareEditingControlForEdit(spread.EditModeReplace);
       }
    }
 
@@ -167,10 +172,10 @@ namespace FarPoint.Win.Spread
       void Rebuild()
       {
          var sheet = Sheet;
+         if (IsCurrentCellInEditMode) EndEdit();
          quiet++;
          try
          {
-            if (IsCurrentCellInEditMode) EndEdit();
             CurrentCell = null;
             if (Columns.Count != sheet.ColumnCount || RowCount != sheet.RowCount || !SameKinds()) Rows.Clear();
             if (!SameKinds())
@@ -191,6 +196,30 @@ namespace FarPoint.Win.Spread
             if (RowCount > 0 && ColumnCount > 0) CurrentCell = this[sheet.ActiveColumnIndex, sheet.ActiveRowIndex];
          }
          finally { quiet--; }
+         StartEditing();
+      }
+
+      // Mono's view moves to the first cell and opens and closes editors of its own accord when its
+      // window is made: kept quiet, and the editor opens afterwards if the grid has the focus.
+      protected override void OnHandleCreated(EventArgs e)
+      {
+         quiet++;
+         try { base.OnHandleCreated(e); }
+         finally { quiet--; }
+         StartEditing();
+      }
+
+      protected override void OnBindingContextChanged(EventArgs e)
+      {
+         quiet++;
+         try { base.OnBindingContextChanged(e); }
+         finally { quiet--; }
+         StartEditing();
+      }
+
+      void StartEditing()
+      {
+         if (!Quiet && ContainsFocus && EditModePermanent && CurrentCell != null && !IsCurrentCellInEditMode) BeginEdit(EditModeReplace);
       }
 
       bool SameKinds()
@@ -249,12 +278,12 @@ namespace FarPoint.Win.Spread
          finally { quiet--; }
       }
 
-      internal void ShowActiveCell()
+      internal bool ShowActiveCell(int row, int column)
       {
-         var sheet = Sheet;
-         if (sheet == null || initializing || sheet.ActiveRowIndex >= RowCount || sheet.ActiveColumnIndex >= ColumnCount) return;
-         var cell = this[sheet.ActiveColumnIndex, sheet.ActiveRowIndex];
-         if (CurrentCell != cell) CurrentCell = cell;
+         if (initializing || row >= RowCount || column >= ColumnCount) return false;
+         CurrentCell = this[column, row];
+         if (CurrentCell != null) Sheet.TakeActiveCell(CurrentCell.RowIndex, CurrentCell.ColumnIndex);
+         return true;
       }
 
       internal void SelectedRowRange(ref int first, ref int last)
@@ -290,21 +319,38 @@ namespace FarPoint.Win.Spread
       protected override void OnCellValuePushed(DataGridViewCellValueEventArgs e)
       {
          base.OnCellValuePushed(e);
-         var sheet = Sheet;
-         if (sheet == null || sheet.IsLocked(e.RowIndex, e.ColumnIndex)) return;
-         var type = TypeAt(e.RowIndex, e.ColumnIndex);
-         bool keep;
-         object value = type.Parse(e.Value, out keep);
-         object old = sheet.GetValue(e.RowIndex, e.ColumnIndex);
-         if (keep || type.Same(old, value)) return;
-         sheet.SetValue(e.RowIndex, e.ColumnIndex, value);
-         if (!Quiet && Change != null) Change(this, new ChangeEventArgs(e.RowIndex, e.ColumnIndex));
+         StoreEntry(e.RowIndex, e.ColumnIndex, e.Value);
       }
 
-      protected override void OnCurrentCellDirtyStateChanged(EventArgs e)
+      // A checkbox toggle counts at once, not when the cell is left (Mono's cell only keeps it as its edited value).
+      void CheckToggled()
       {
-         base.OnCurrentCellDirtyStateChanged(e);
-         if (IsCurrentCellDirty && CurrentCell is DataGridViewCheckBoxCell) CommitEdit(DataGridViewDataErrorContexts.Commit);
+         var cell = CurrentCell as DataGridViewCheckBoxCell;
+         if (cell != null && cell.IsInEditMode) StoreEntry(cell.RowIndex, cell.ColumnIndex, cell.EditingCellFormattedValue);
+      }
+
+      protected override void OnCellMouseUp(DataGridViewCellMouseEventArgs e)
+      {
+         base.OnCellMouseUp(e);
+         CheckToggled();
+      }
+
+      protected override void OnKeyUp(KeyEventArgs e)
+      {
+         base.OnKeyUp(e);
+         CheckToggled();
+      }
+
+      void StoreEntry(int row, int column, object entry)
+      {
+         var sheet = Sheet;
+         if (sheet == null || sheet.IsLocked(row, column)) return;
+         var type = TypeAt(row, column);
+         bool keep;
+         object value = type.Parse(entry, out keep);
+         if (keep || type.Same(sheet.GetValue(row, column), value)) return;
+         sheet.SetValue(row, column, value);
+         if (!Quiet && Change != null) Change(this, new ChangeEventArgs(row, column));
       }
 
       protected override void OnCellFormatting(DataGridViewCellFormattingEventArgs e)
@@ -363,7 +409,7 @@ namespace FarPoint.Win.Spread
       protected override void OnEnter(EventArgs e)
       {
          base.OnEnter(e);
-         if (EditModePermanent && CurrentCell != null && !IsCurrentCellInEditMode) BeginEdit(EditModeReplace);
+         StartEditing();
       }
 
       protected override void OnCellClick(DataGridViewCellEventArgs e)
@@ -396,9 +442,20 @@ namespace FarPoint.Win.Spread
          return ForwardKey(keyData) || base.ProcessDialogKey(keyData);
       }
 
+      // A key that reaches the grid itself while an editor is open (a combo keeps no focus) has
+      // already been handed to that editor by Mono's view; the grid then leaves the keys the editor takes.
       protected override void OnKeyDown(KeyEventArgs e)
       {
-         if (ForwardKey(e.KeyData)) { e.Handled = true; return; }
+         var open = base.EditingControl as IDataGridViewEditingControl;
+         if (open == null && ForwardKey(e.KeyData)) { e.Handled = true; return; }
+         Keys code = e.KeyCode;
+         if (open != null && (code == Keys.Enter || code == Keys.Tab) && inputMap.IsNone(e.KeyData))
+         {
+            if (open is FpCombo) ((FpCombo)open).AfterKey(e);
+            e.Handled = true;
+            return;
+         }
+         if (open != null && open.EditingControlWantsInputKey(e.KeyData, false)) { e.Handled = true; return; }
          base.OnKeyDown(e);
       }
    }

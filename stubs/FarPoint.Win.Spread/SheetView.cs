@@ -432,12 +432,11 @@ namespace FarPoint.Win.Spread
       public void SetActiveCell(int row, int column)
       {
          if (!InSheet(row, column)) return;
-         activeRow = row;
-         activeColumn = column;
-         if (Owner != null && !Initializing) Owner.ShowActiveCell();
+         // The grid reports the new cell once it is there, so until then the old one stays active.
+         if (Owner == null || Initializing || !Owner.ShowActiveCell(row, column)) TakeActiveCell(row, column);
       }
 
-      // The grid reports the cell the user moved to.
+      // The cell the grid has moved to.
       internal void TakeActiveCell(int row, int column)
       {
          activeRow = row;
