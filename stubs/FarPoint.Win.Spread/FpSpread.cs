@@ -87,7 +87,7 @@ namespace FarPoint.Win.Spread
          ColumnHeadersDefaultCellStyle.WrapMode = DataGridViewTriState.True;
          ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter;
          RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing;
-         RowHeadersWidth = 44;
+         RowHeadersWidth = 48;
          Sheets = new SpreadSheetList(this);
          NamedStyles = new SpreadNamedStyleList();
          HorizontalScrollBar = new SpreadScrollBarSettings();
