@@ -183,6 +183,7 @@ namespace FarPoint.Win.Spread
                Columns.Clear();
                for (int c = 0; c < sheet.ColumnCount; c++) Columns.Add(NewColumn(sheet.Columns.Get(c).CellType));
             }
+            if (sheet.ColumnCount == 0) return;
             RowCount = sheet.RowCount;
             for (int c = 0; c < sheet.ColumnCount; c++)
             {

@@ -106,7 +106,6 @@ namespace FarPoint.Win.Spread
       }
 
       public SpreadRow Default { get; private set; }
-      public int Count { get { return sheet.RowCount; } }
 
       public void Clear() { sheet.RowCount = 0; }
    }
@@ -125,7 +124,6 @@ namespace FarPoint.Win.Spread
       }
 
       public SpreadColumn Default { get; private set; }
-      public int Count { get { return sheet.ColumnCount; } }
    }
 
    /// <summary>One cell of the sheet, or of its column header, read and written through the sheet.</summary>
