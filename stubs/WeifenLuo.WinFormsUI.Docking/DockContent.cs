@@ -98,11 +98,6 @@ namespace WeifenLuo.WinFormsUI.Docking
 
         internal bool IsHidden { get; set; }
 
-        // Documents and tool windows are embedded in the panel, never MDI children (Mono's MDI
-        // child window manager throws when such a form is re-parented), so the owner set here is
-        // only kept.
-        public new Form MdiParent { get; set; }
-
         internal void RaiseActivated()
         {
             OnActivated(EventArgs.Empty);
