@@ -106,7 +106,6 @@ namespace FarPoint.Win.Spread
       }
 
       public SpreadRow Default { get; private set; }
-      public int Count { get { return sheet.RowCount; } }
 
       public void Clear() { sheet.RowCount = 0; }
    }
@@ -125,7 +124,6 @@ namespace FarPoint.Win.Spread
       }
 
       public SpreadColumn Default { get; private set; }
-      public int Count { get { return sheet.ColumnCount; } }
    }
 
    /// <summary>One cell of the sheet, or of its column header, read and written through the sheet.</summary>
@@ -432,12 +430,11 @@ namespace FarPoint.Win.Spread
       public void SetActiveCell(int row, int column)
       {
          if (!InSheet(row, column)) return;
-         activeRow = row;
-         activeColumn = column;
-         if (Owner != null && !Initializing) Owner.ShowActiveCell();
+         // The grid reports the new cell once it is there, so until then the old one stays active.
+         if (Owner == null || Initializing || !Owner.ShowActiveCell(row, column)) TakeActiveCell(row, column);
       }
 
-      // The grid reports the cell the user moved to.
+      // The cell the grid has moved to.
       internal void TakeActiveCell(int row, int column)
       {
          activeRow = row;
