@@ -25,7 +25,7 @@ Friend Class MainWindow
                   "<InputDll><FileName>" & dll & "</FileName><ClassName>BoxStandIn.BoxInputPlugin</ClassName></InputDll>" &
                   "<Draw2DDll><FileName>" & dll & "</FileName><ClassName>BoxStandIn.BoxDraw2D</ClassName></Draw2DDll>" &
                   "<Draw3DDll><FileName/><ClassName/></Draw3DDll><FileConvDll><FileName/><ClassName/></FileConvDll></ExtensionDll>")
-               File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "samples", "box-ok.box"), Path.Combine(dir, "box-ok.box"))
+               File.Copy(Path.Combine(Path.GetDirectoryName(GetType(MainWindow).Assembly.Location), "samples", "box-ok.box"), Path.Combine(dir, "box-ok.box"))
                Environment.SetEnvironmentVariable("DRAFT_MAN_LINKED_KEY", New BoxStandIn.BoxInputPlugin().GetLinkedKey())
                Directory.SetCurrentDirectory(dir)
                Dim main As New MDIMain()
