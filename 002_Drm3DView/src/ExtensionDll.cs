@@ -11,6 +11,15 @@ namespace Drm3DView
     /// </summary>
     public class ExtensionDll
     {
+        /// <summary>
+        /// Dll構造体（001のExtensionDll.DLLInfoと同じXML要素名）
+        /// </summary>
+        public struct DLLInfo
+        {
+            public string FileName;     // Dllファイルのパス
+            public string ClassName;    // クラス名
+        }
+
         public DLLInfo InputDll = new DLLInfo();
         public DLLInfo Draw2DDll = new DLLInfo();
         public DLLInfo Draw3DDll = new DLLInfo();

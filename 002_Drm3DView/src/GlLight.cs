@@ -250,4 +250,12 @@ namespace Drm3DView
 
         #endregion // 描画に関する処理
     }
+
+    /// <summary>
+    /// ライトの種類（値が光源位置のwになる：1は点光源）
+    /// </summary>
+    public enum LightType
+    {
+        Spot = 1
+    }
 }

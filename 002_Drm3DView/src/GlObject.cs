@@ -347,7 +347,7 @@ namespace Drm3DView
                 Color4 colEmission = m_materialEmission;
                 // Cylinders take ambient and diffuse colour from the scene's colour table by
                 // index; with no match the object's own material is kept.
-                if (m_objectInfo.Type == FileInc3D.OBJECT_TYPE.CYLINDER)
+                if (m_objectInfo.Type == FileInc3D.OBJECT_TYPE.TEKKIN)
                 {
                     foreach(CylinderColor colInfo in m_ParentScene.SceneInfo.lstCylinderColor)
                     {
@@ -397,7 +397,7 @@ namespace Drm3DView
                 m_lstPrimitive = null;
                 return;
             }
-            if (m_objectInfo.VertexType == FileInc3D.VERTEX_TYPE.TUBE)
+            if (m_objectInfo.VertexType == FileInc3D.VERTEX_TYPE.CYLINDER)
             {
                 m_lstPrimitive = new List<GlPrimitive>();
 
@@ -547,7 +547,7 @@ namespace Drm3DView
             GL.PushMatrix();
 
             // チューブの始点、終点、折り曲げ部分でカリングを無効
-            if (ObjectType == FileInc3D.OBJECT_TYPE.TUBE)
+            if (m_objectInfo.VertexType == FileInc3D.VERTEX_TYPE.CYLINDER)
             {
                 GL.Disable(EnableCap.CullFace);
             }
@@ -701,7 +701,7 @@ namespace Drm3DView
                     GL.End();
                 }
             }
-            else if (m_objectInfo.VertexType == FileInc3D.VERTEX_TYPE.TUBE)
+            else if (m_objectInfo.VertexType == FileInc3D.VERTEX_TYPE.CYLINDER)
             {
                 // チューブ描画
                 foreach (GlPrimitive prim in m_lstPrimitive)
@@ -738,5 +738,17 @@ namespace Drm3DView
 
             GL.PopMatrix();
         }
+    }
+
+    /// <summary>
+    /// ポリゴンの描画モード（名前がDrm3DViewInfo.configに書かれる）
+    /// </summary>
+    public enum PolygonDrawMode
+    {
+        Fill,           // 塗りつぶし表示
+        Texture,        // テクスチャ
+        Transparent,    // 透過
+        Wireframe,      // ワイヤーフレーム
+        Hidden          // 非表示
     }
 }

@@ -218,13 +218,13 @@ namespace Drm3DView
 
 				switch (objectInfo.Type)
 				{
-					case DrmInterface.FileInc3D.OBJECT_TYPE.TYPE_WALL:
+					case DrmInterface.FileInc3D.OBJECT_TYPE.KUTAI:
 						obj.DrawMode = m_sceneInfo.wallDispMode;
 						obj.MaterialAmbient = m_sceneInfo.colWall;
 						obj.MaterialDiffuse = m_sceneInfo.colWall;
 						obj.TextureId = m_textureId;
 						break;
-					case DrmInterface.FileInc3D.OBJECT_TYPE.TYPE_CYLINDER:
+					case DrmInterface.FileInc3D.OBJECT_TYPE.TEKKIN:
 						obj.DrawMode = PolygonDrawMode.Fill;
 						// Only registers the bar's colour index here; actual colours are fetched
 						// once after the loop by InitializeBarColor.
@@ -421,12 +421,12 @@ namespace Drm3DView
 			//
 			foreach (GlObject obj in m_lstObject)
 			{
-				if (obj.IsEnabled && obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.TYPE_CYLINDER)
+				if (obj.IsEnabled && obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.TEKKIN)
 					obj.DrawObject();
 			}
 			foreach (GlObject obj in m_lstObject)
 			{
-				if (obj.IsEnabled && obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.TYPE_WALL)
+				if (obj.IsEnabled && obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.KUTAI)
 					obj.DrawObject();
 			}
 
@@ -492,7 +492,7 @@ namespace Drm3DView
 
 			foreach (GlObject obj in m_lstObject)
 			{
-				if (obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.TYPE_WALL)
+				if (obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.KUTAI)
 					obj.DrawMode = mode;
 			}
 
@@ -565,7 +565,7 @@ namespace Drm3DView
 				//
 				foreach (GlObject obj in m_lstObject)
 				{
-					if (obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.TYPE_WALL)
+					if (obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.KUTAI)
 					{
 						obj.MaterialAmbient = m_sceneInfo.colWall;
 						obj.MaterialDiffuse = m_sceneInfo.colWall;
@@ -675,7 +675,7 @@ namespace Drm3DView
 			//
 			foreach (GlObject obj in m_lstObject)
 			{
-				if (obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.TYPE_WALL)
+				if (obj.ObjectType == DrmInterface.FileInc3D.OBJECT_TYPE.KUTAI)
 				{
 					obj.TextureId = m_textureId;
 				}

@@ -255,4 +255,32 @@ namespace Drm3DView
 		[XmlIgnore]
 		public List<CylinderColor> lstCylinderColor = new List<CylinderColor>();
 	}
+
+	/// <summary>
+	/// マウスホイールの機能
+	/// </summary>
+	public enum MouseWheelMode
+	{
+		ScaleChange = 0,	// 拡大・縮小
+		MoveZ = 1			// 前後移動
+	}
+
+	/// <summary>
+	/// 視点（全体の位置・姿勢・倍率）
+	/// </summary>
+	public struct PointOfView
+	{
+		public Vector3 Position;
+		public Quaternion RotateQ;
+		public Vector3 Scale;
+	}
+
+	/// <summary>
+	/// バーカラーのインデックスと色
+	/// </summary>
+	public struct CylinderColor
+	{
+		public int index;
+		public Color4 col;
+	}
 }
