@@ -55,9 +55,12 @@ namespace Drm3DView
             if (bValidEnv == false)
             {
                 MessageBox.Show("単独で起動できません。", Properties.Resources.Drm3DViewTitle, MessageBoxButtons.OK, MessageBoxIcon.Error);
-                // Close does not leave this method, so the status text and the closing handler
-                // below are still set.
-                Close();
+                // The close is posted to run after Load: under Mono, Close inside Load disposes
+                // the maximized form before it is shown, and Show then throws
+                // ObjectDisposedException. The closing handler below is not attached, so a
+                // refused start saves no settings.
+                BeginInvoke(new MethodInvoker(Close));
+                return;
             }
 
             //説明文変更
@@ -78,7 +81,11 @@ namespace Drm3DView
         {
             //OpenGL関連の終了処理
             if (m_glScene != null)
+            {
+                //シーン設定情報を起動時に読んだファイルへ保存
+                m_glScene.SaveSceneInfo(Properties.Settings.Default.GlSceneInfoFileName);
                 m_glScene.TerminateScene();
+            }
         }
 
         /// <summary>
