@@ -95,6 +95,9 @@ Public Class BaseDataForm
         Dim i As Integer
         ' Both combo boxes list the same diameters from MageSizeInfo.D_TEKKIN. If the stored
         ' diameter is not in that list, no item is selected.
+        ' 初期状態で再度呼ばれても径が重複しないよう、一旦クリアする
+        cbMageKei.Items.Clear()
+        cbTugiKei.Items.Clear()
         For Each i In MageSizeInfo.D_TEKKIN
             cbMageKei.Items.Add(i)
             If m_nBaseData.iMageKei = i Then

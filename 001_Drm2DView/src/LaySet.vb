@@ -20,6 +20,9 @@ Public Class LaySet
             ' The colour is kept in the cell's BackColor; the link text is always the column text.
             DataGridLayer.Rows(nIndex).Cells(2).Style.BackColor = tLayer.Line1
             DataGridLayer.Rows(nIndex).Cells(3).Style.BackColor = tLayer.Line2
+            ' Mono は UseColumnTextForLinkValue の文字を表示もクリックもしないため、値にも入れる
+            DataGridLayer.Rows(nIndex).Cells(2).Value = colLine1.Text
+            DataGridLayer.Rows(nIndex).Cells(3).Value = colLine2.Text
         Next
 
         '----- 文字色
@@ -29,6 +32,7 @@ Public Class LaySet
 
             DataGridText.Rows(nIndex).Cells(0).Value = tText.Name
             DataGridText.Rows(nIndex).Cells(1).Style.BackColor = tText.Color
+            DataGridText.Rows(nIndex).Cells(1).Value = DataGridViewLinkColumn1.Text
         Next
 
         '----- 鉄筋表文字色 作図データ優先

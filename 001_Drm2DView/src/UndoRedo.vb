@@ -108,8 +108,9 @@ Public Class UndoRedo
             'なにもない状態になる。その結果１番目のlist登録をinitReturnが行う
             Exit Sub
         End If
-        g_nKouzouFileInc = m_nSaveList(0).m_nKouzouFileInc
-        g_nHaikinFileInc = m_nSaveList(0).m_nHaikinFileInc
+        ' 複製を渡す（そのまま渡すと以後の編集が初期状態の退避データを書き換える）
+        g_nKouzouFileInc = m_nSaveList(0).m_nKouzouFileInc.DeepCopy
+        g_nHaikinFileInc = m_nSaveList(0).m_nHaikinFileInc.DeepCopy
         Call SavePoint()
     End Sub
 
