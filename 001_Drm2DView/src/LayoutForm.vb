@@ -747,6 +747,11 @@ Public Class LayoutForm
     End Sub
 
 
+    ' キー移動中は矢印キーを入力キーにする（Mono の HScrollBar は矢印キーをフォーカス移動に使い、KeyDown に届かない）
+    Private Sub HScrollBar_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles HScrollBar.PreviewKeyDown
+        If m_bKeyMoveMode Then e.IsInputKey = True
+    End Sub
+
     Private Sub LayoutForm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Key handling applies only after "↑↓←→・移動" was chosen on an object. KeyPreview lets the
         ' form see the keys before child controls.

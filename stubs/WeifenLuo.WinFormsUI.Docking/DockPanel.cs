@@ -28,7 +28,7 @@ namespace WeifenLuo.WinFormsUI.Docking
             documents.SelectedIndexChanged += (s, e) =>
             {
                 if (!showing && documents.SelectedTab != null)
-                    ActivateDocument((DockContent)documents.SelectedTab.Tag);
+                    FocusDocument((DockContent)documents.SelectedTab.Tag);
             };
         }
 
@@ -111,6 +111,7 @@ namespace WeifenLuo.WinFormsUI.Docking
                     content.TextChanged += (s, e) => page.Text = content.Text;
                     page.Controls.Add(content);
                     documents.TabPages.Add(page);
+                    HookActivation(content, content);
                 }
                 content.Visible = true;
             }
@@ -145,6 +146,23 @@ namespace WeifenLuo.WinFormsUI.Docking
         private TabPage PageOf(DockContent content)
         {
             return documents.TabPages.Cast<TabPage>().FirstOrDefault(p => p.Tag == content);
+        }
+
+        // A click inside a document activates it and gives it the keyboard focus (its first
+        // control that takes it), as a click on its tab does.
+        private void HookActivation(DockContent content, Control control)
+        {
+            control.MouseDown += (s, e) => FocusDocument(content);
+            foreach (Control child in control.Controls)
+                HookActivation(content, child);
+        }
+
+        private void FocusDocument(DockContent content)
+        {
+            ActivateDocument(content);
+            if (!content.ContainsFocus)
+                if (!content.SelectNextControl(null, true, false, true, true))
+                    content.Focus();
         }
 
         // Selects the document's tab; the document raises Activated, the previous one Deactivate.
