@@ -53,7 +53,7 @@ Public Class LayoutJobTests
    End Sub
 
    ' Drags the first object of the structure drawing by (dx, dy) canvas pixels.
-   Private Shared Function DragFirstObject(form As LayoutForm, dx As Integer, dy As Integer) As FileInc.T_LyJOUHOUTbl
+   Friend Shared Function DragFirstObject(form As LayoutForm, dx As Integer, dy As Integer) As FileInc.T_LyJOUHOUTbl
       Dim dp = form.GetDrawProc()
       Dim info = dp.GetNowLayoutList()(0)
       Dim r = info.GetRect()

@@ -70,6 +70,33 @@ Friend Class MainWindow
       Return CType(GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule").GetField(name).GetValue(Nothing), FileInc)
    End Function
 
+   ' A global of the program (GlobalModule), e.g. g_nInputBaseData.
+   Public Shared Function [Global](name As String) As Object
+      Return GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule").GetField(name).GetValue(Nothing)
+   End Function
+
+   ' A control of a form (designer fields are Friend WithEvents properties).
+   Public Shared Function Part(form As Object, name As String) As Object
+      Return form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+   End Function
+
+   ' Answers the program's next message box with the given button; the function returned gives
+   ' its text once it was shown (Mono shows a message box as a form of its own).
+   Public Shared Function AnswerMessageBox(answer As DialogResult) As Func(Of String)
+      Dim text As String = Nothing
+      Dim t As New Windows.Forms.Timer With {.Interval = 50}
+      AddHandler t.Tick,
+         Sub()
+            Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+            If box Is Nothing Then Return
+            t.Stop()
+            text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+            box.DialogResult = answer
+         End Sub
+      t.Start()
+      Return Function() text
+   End Function
+
    ' A mouse press, move or release on the page canvas of a layout form.
    Public Shared Sub Mouse(form As LayoutForm, handler As String, x As Integer, y As Integer)
       CallOn(form, handler, form, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
