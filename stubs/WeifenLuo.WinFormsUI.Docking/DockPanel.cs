@@ -63,7 +63,7 @@ namespace WeifenLuo.WinFormsUI.Docking
         }
 
         // Closing the window asks its documents first, as it asks MDI children: one that cancels
-        // leaves the window's FormClosing with Cancel set.
+        // leaves the window's FormClosing with Cancel set, and the documents after it are not asked.
         protected override void OnParentChanged(EventArgs e)
         {
             Form form = Parent as Form;
@@ -78,7 +78,11 @@ namespace WeifenLuo.WinFormsUI.Docking
         private void CloseDocuments(object sender, System.ComponentModel.CancelEventArgs e)
         {
             foreach (DockContent content in contents.Where(c => c.State == DockState.Document && !c.IsHidden).ToList())
+            {
                 e.Cancel = content.RaiseFormClosing(e.Cancel);
+                if (e.Cancel)
+                    break;
+            }
         }
 
         private void UpdateLeftWidth()

@@ -216,6 +216,26 @@ Public Class EditJobTests
    End Sub
 
    <Fact>
+   Public Sub ClosingWithChangesAsksOnceAndCancelKeepsTheDrawing()
+      MainWindow.Run(
+         Sub(w)
+            Assert.True(w.ToolBar.KouzouDrw())
+            Assert.True(w.ToolBar.HaikinDrw())
+            Dim ly = LayoutJobTests.DragFirstObject(w.Main.GetLayoutForm(), 40, 0)
+            Dim moved = ly.GentenX
+            Dim answered = MainWindow.AnswerMessageBox(DialogResult.Cancel)
+            w.Main.Close()
+            Assert.Equal("現在の描画内容を保存しますか？", answered())
+            Assert.False(w.Main.IsDisposed)
+            Assert.Equal(moved, MainWindow.Drawing("g_nKouzouFileInc").LyJOUHOUTbl(0).GentenX)
+
+            MainWindow.AnswerMessageBox(DialogResult.No)
+            w.Main.Close()
+            Assert.True(w.Main.IsDisposed)
+         End Sub)
+   End Sub
+
+   <Fact>
    Public Sub InitReturnGoesBackToTheFirstStateEachTime()
       MainWindow.Run(
          Sub(w)

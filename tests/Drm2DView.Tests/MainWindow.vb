@@ -80,21 +80,24 @@ Friend Class MainWindow
       Return form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
    End Function
 
-   ' Answers the program's next message box with the given button; the function returned gives
-   ' its text once it was shown (Mono shows a message box as a form of its own).
+   ' Answers the program's message boxes from now on with the given button, until the function
+   ' returned is called: it gives the texts shown, joined by "|" (Mono shows a message box as a form
+   ' of its own).
    Public Shared Function AnswerMessageBox(answer As DialogResult) As Func(Of String)
-      Dim text As String = Nothing
+      Dim texts As New List(Of String)
       Dim t As New Windows.Forms.Timer With {.Interval = 50}
       AddHandler t.Tick,
          Sub()
-            Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+            Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.DialogResult = DialogResult.None)
             If box Is Nothing Then Return
-            t.Stop()
-            text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+            texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
             box.DialogResult = answer
          End Sub
       t.Start()
-      Return Function() text
+      Return Function()
+                t.Stop()
+                Return String.Join("|", texts)
+             End Function
    End Function
 
    ' A mouse press, move or release on the page canvas of a layout form.
