@@ -83,8 +83,8 @@ Partial Public Class Tekkin
                     spen.Color = color4
                     ' Y is subtracted because screen Y grows downward. Aspect stretches the
                     ' vertical direction only.
-                    sg.DrawLine(spen, Xtext + (DPT(i).FX1 - CenterX) * picRatio, Ytext - (DPT(i).FY1 - CenterY) * picRatio * Aspect, _
-                     Xtext + (DPT(i).FP1 - CenterX) * picRatio, Ytext - (DPT(i).FP2 - CenterY) * picRatio * Aspect)
+                    sg.DrawLine(spen, CSng(Xtext + (DPT(i).FX1 - CenterX) * picRatio), CSng(Ytext - (DPT(i).FY1 - CenterY) * picRatio * Aspect), _
+                     CSng(Xtext + (DPT(i).FP1 - CenterX) * picRatio), CSng(Ytext - (DPT(i).FP2 - CenterY) * picRatio * Aspect))
                 Case 2
                     spen.Color = color4
                     If DPT(i).FP1 * picRatio > 0 Then

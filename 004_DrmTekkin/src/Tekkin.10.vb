@@ -218,7 +218,8 @@ Partial Public Class Tekkin
 
             ' Entries with DataElm 0 or less are left out of the output and the count.
             If TmpPrim.DataElm > 0 Then
-                ReplacePrim = New FileInc.T_PrmDrwTbl3
+                ' The record itself is moved, so element, layer, pen, text and size stay with it.
+                ReplacePrim = TmpPrim
                 PrmTblVol = PrmTblVol + 1
                 ' Primitive names 1 to OffsetCodeVol take the freed codes in order. Higher names
                 ' are numbered on from the end of the table: with codes {3,7}, name 2 becomes 7

@@ -6,7 +6,7 @@ Partial Public Class Tekkin
     Inherits System.Windows.Forms.Form
 
     Private bReqSavTek As Boolean = False       ' BOOL    bReqSavTek;
-    Private bReqSavTei As Boolean = False       ' BOOL    bReqSavTei;
+    Friend bReqSavTei As Boolean = False       ' BOOL    bReqSavTei;
 
     Private WithEvents Check As New FarPoint.Win.FpCheckBox     ' 丸め方法用
 
