@@ -1,3 +1,5 @@
+Imports DrmInterface
+
 ''' <summary>
 ''' Globals shared by the rebar table (Tekkin), the variable-length table (Henka) and the shape
 ''' editor (Draw): paths, loaded data, table settings, colours and the shape editor's state.
