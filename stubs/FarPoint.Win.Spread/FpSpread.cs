@@ -143,7 +143,9 @@ namespace FarPoint.Win.Spread
 
       internal SheetView Sheet { get { return Sheets.Count > 0 ? Sheets[0] : null; } }
 
-      bool Quiet { get { return quiet > 0 || initializing || Sheet == null || Sheet.Initializing; } }
+      // No events before the grid's window exists: the form is still being built (004's Tekkin sets
+      // the active cell in its constructor, before the figure its EnterCell handler draws on).
+      bool Quiet { get { return quiet > 0 || initializing || !IsHandleCreated || Sheet == null || Sheet.Initializing; } }
 
       public void BeginInit() { initializing = true; }
 
