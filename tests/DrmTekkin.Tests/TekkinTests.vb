@@ -1,0 +1,138 @@
+Imports System.Reflection
+
+''' <summary>
+''' The rebar table editor: start-up, a grid edit, and OK's write-back. Needs a display (xvfb-run)
+''' and, for the start-up test, xdotool to answer the message box of the started program.
+''' </summary>
+<Collection("Tekkin")>
+Public Class TekkinTests
+
+   ' Two bars of the rebar drawing, its table object (code 1, HenkTekinNo -1) and the bars' shapes.
+   Private Shared Function Drawing(withBars As Boolean) As FileInc
+      Dim f As New FileInc
+      If withBars Then
+         f.TekkinTblSet(1, "S", 1, 16, 9350, 20, 1.56, 14.586, 291.72, 1, 1, 0)
+         f.TekkinTblSet(2, "H", 1, 13, 4850, 36, 0.995, 4.826, 173.736, 2, 1, 0)
+      End If
+      f.KanriTblSet("鉄筋表", 0, 2, -1, True)
+      f.PrmDrwTblSet(1, 11, 13, 3, 0, 0, 0, 0, 0, 0, 1000, 0, 0, "", 0, 0, 0)
+      f.PrmDrwTblSet(1, 11, 13, 3, 0, 0, 0, 0, 0, 0, 0, -500, 0, "", 0, 0, 0)
+      f.TekiyouTblSet(1, 1, 0, 0, 9350, 0, 0)
+      f.TekiyouTblSet(2, 1, 0, 0, 1000, 0, 0)
+      f.TekiyouTblSet(2, 1, 1000, 0, 1000, 800, 0)
+      f.RecVol.TekkinTblVol = f.TekkinTbl.Count
+      f.RecVol.KanriTblVol = f.KanriTbl.Count
+      f.RecVol.PrmDrwTblVol = f.PrmDrwTbl.Count
+      Return f
+   End Function
+
+   Private Shared Function Member(frm As Tekkin, name As String) As Object
+      Return GetType(Tekkin).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)
+   End Function
+
+   ' The form as the program opens it. The test host's own argument is no FileInc, so the
+   ' constructor keeps the drawing set here, as it keeps any drawing it cannot replace.
+   Private Shared Function Open(withBars As Boolean, path As String) As Tekkin
+      m_FileInc = Drawing(withBars)
+      FileInc.FileSave(path, m_FileInc)
+      Dim frm As New Tekkin()
+      m_XmlFile = path
+      frm.Show()
+      Application.DoEvents()
+      Return frm
+   End Function
+
+   ' Answers the next message box with the given button, as a user would.
+   Private Shared Sub Answer(result As DialogResult)
+      Dim t As New Timer With {.Interval = 200}
+      AddHandler t.Tick, Sub()
+                            For Each f As Form In Application.OpenForms
+                               If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                               t.Stop()
+                               For Each c As Control In f.Controls
+                                  If TypeOf c Is Button AndAlso CType(c, Button).DialogResult = result Then
+                                     CType(c, Button).PerformClick()
+                                     Return
+                                  End If
+                               Next
+                               f.Close()
+                               Return
+                            Next
+                         End Sub
+      t.Start()
+   End Sub
+
+   <Fact>
+   Public Sub GridEdit_RecomputesUnitAndTotalMass()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         SDWeight(19) = 2.25
+         Dim grid As DataGridView = Member(frm, "TekkinGrid")
+         grid.CurrentCell = grid(2, 0)
+         grid.BeginEdit(True)
+         grid.EditingControl.Text = "19"
+         grid.EndEdit()
+         Application.DoEvents()
+
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         Assert.Equal(2.25, CDbl(sheet.GetValue(0, 5)))
+         Assert.Equal(21.038, CDbl(sheet.GetValue(0, 6)), 3)
+         Assert.Equal(420.76, CDbl(sheet.GetValue(0, 7)), 2)
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub OK_WritesTheTableObjectBack()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Answer(DialogResult.No)
+         GetType(Tekkin).GetMethod("OKButton_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {frm, EventArgs.Empty})
+         Assert.Equal(0, Environment.ExitCode)
+
+         Dim saved As New FileInc
+         Assert.True(FileInc.FileLoad(path, saved))
+         Dim table = saved.PrmDrwTbl.Where(Function(p) p.ObjName = 1).ToList()
+         Assert.Contains(table, Function(p) p.DataElm = 11 And p.Layer = 13)
+         Dim texts = table.Where(Function(p) p.DataElm = 2).Select(Function(p) Trim(p.MojiRETU)).ToList()
+         Assert.Contains("鉄筋質量表", texts)
+         Assert.Contains("9350", texts)
+         Assert.Contains("173.736", texts)
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub StartWithoutBars_Refuses()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      FileInc.FileSave(path, Drawing(False))
+      Dim psi As New ProcessStartInfo("mono", """" & GetType(Tekkin).Assembly.Location & """ """ & path & """")
+      psi.UseShellExecute = False
+      psi.EnvironmentVariables("MONO_IOMAP") = "all"
+      Using p As Process = Process.Start(psi)
+         ' "鉄筋質量表データがありません": answered with Enter, then the program ends.
+         Dim answered As Boolean = False
+         For i As Integer = 1 To 120
+            If p.WaitForExit(500) Then Exit For
+            Dim find As Process = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name ^DrmTekkin$") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim win As String = find.StandardOutput.ReadToEnd().Trim()
+            find.WaitForExit()
+            If win <> "" Then
+               Process.Start(New ProcessStartInfo("xdotool", "key --window " & win.Split(vbLf)(0) & " Return") With {.UseShellExecute = False, .RedirectStandardError = True}).WaitForExit()
+               answered = True
+            End If
+         Next
+         If Not p.HasExited Then p.Kill()
+         Assert.True(answered)
+         Assert.Equal(1, p.ExitCode)
+      End Using
+      File.Delete(path)
+   End Sub
+
+End Class
