@@ -87,10 +87,10 @@ Partial Public Class DxfOutput
                     ' With several pages selected, each file gets the last two digits of its page
                     ' number after the base name. For example, base "C:\out\map.dxf" and page 3
                     ' give "C:\out\map03.dxf", and page 12 gives "map12.dxf".
-                    strCnvFname = System.IO.Path.GetDirectoryName(strCnvFnameBase) & "\" _
-                                & System.IO.Path.GetFileNameWithoutExtension(strCnvFnameBase) _
+                    strCnvFname = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(strCnvFnameBase), _
+                                  System.IO.Path.GetFileNameWithoutExtension(strCnvFnameBase) _
                                 & strFromPage.Substring(strFromPage.Length - 2) _
-                                & System.IO.Path.GetExtension(strCnvFnameBase)
+                                & System.IO.Path.GetExtension(strCnvFnameBase))
                 Else
                     strCnvFname = strCnvFnameBase
                 End If

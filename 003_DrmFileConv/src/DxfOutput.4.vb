@@ -252,7 +252,7 @@ Partial Public Class DxfOutput
                 For Each dxfLtype As DxfConvertInfo.T_DXF_LTYPE In m_DxfConvertInfo.m_lstDxfLtype
                     If dxfLtype.Name <> "" Then dgCol.Items.Add(dxfLtype.Name)
                 Next
-                For Each convLtype In m_DxfConvertInfo.m_lstConvLtype
+                For Each convLtype As DxfConvertInfo.T_CONVERT_LTYPE In m_DxfConvertInfo.m_lstConvLtype
                     dgLtypeSetting.Rows.Add()
                     iRowIndex = dgLtypeSetting.Rows.Count - 1
                     dgLtypeSetting.Rows(iRowIndex).Cells(0).Value = convLtype.LtypeName
@@ -266,7 +266,7 @@ Partial Public Class DxfOutput
                         cmbOtherStyle.Items.Add(dxfStyle.Name)
                     End If
                 Next
-                For Each convStyle In m_DxfConvertInfo.m_lstConvStyle
+                For Each convStyle As DxfConvertInfo.T_CONVERT_STYLE In m_DxfConvertInfo.m_lstConvStyle
                     dgStyleSetting.Rows.Add()
                     iRowIndex = dgStyleSetting.Rows.Count - 1
                     dgStyleSetting.Rows(iRowIndex).Cells(0).Value = convStyle.StyleName

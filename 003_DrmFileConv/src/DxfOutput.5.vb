@@ -467,5 +467,65 @@ Partial Public Class DxfOutput
                 End If
         End Select
     End Sub
+
+    ''' <summary>
+    ''' DgStyleSettingのセル終了イベント
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub dgDxfStyleSetting_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgDxfStyleSetting.CellEndEdit
+        Dim dg As DataGridView = CType(sender, DataGridView)
+        Dim styObjS As String
+        Dim dgValS As String
+        Select Case (dg.Columns(e.ColumnIndex).Name)
+            Case "colDxfStyleName"
+                If dataGridViewTextBox IsNot Nothing Then
+                    RemoveHandler dataGridViewTextBox.KeyPress, AddressOf dataGridViewTextBoxAlphaNumber_KeyPress
+                    RemoveHandler dataGridViewTextBox.KeyDown, AddressOf dgDxfLayerTextBox_KeyDown
+                    dataGridViewTextBox = Nothing
+                End If
+                styObjS = m_DxfConvertInfo.m_lstDxfStyle(e.RowIndex).Name
+                dgValS = CStr(dg.CurrentCell.Value)
+                If styObjS <> dgValS Then
+                    ' A style name is referenced by the conversion entries and by the style for
+                    ' other text, so both follow the rename.
+                    If styObjS <> "" Then
+                        For Each convStyleObj As DxfConvertInfo.T_CONVERT_STYLE In m_DxfConvertInfo.m_lstConvStyle
+                            If convStyleObj.DxfStyleName = styObjS Then
+                                convStyleObj.DxfStyleName = dgValS
+                            End If
+                        Next
+                        If m_DxfConvertInfo.m_otherConvStyle = styObjS Then
+                            m_DxfConvertInfo.m_otherConvStyle = dgValS
+                        End If
+                    End If
+                    m_DxfConvertInfo.m_lstDxfStyle(e.RowIndex).Name = dgValS
+                End If
+            Case "colDxfStyleHeight", "colDxfStyleWidthFactor", "colDxfStyleAngle"
+                If dataGridViewTextBox IsNot Nothing Then
+                    RemoveHandler dataGridViewTextBox.KeyPress, AddressOf dataGridViewTextBoxFloat_KeyPress
+                    dataGridViewTextBox = Nothing
+                End If
+                Select Case (dg.Columns(e.ColumnIndex).Name)
+                    Case "colDxfStyleHeight"
+                        m_DxfConvertInfo.m_lstDxfStyle(e.RowIndex).Height = CStr(dg.CurrentCell.Value)
+                    Case "colDxfStyleWidthFactor"
+                        m_DxfConvertInfo.m_lstDxfStyle(e.RowIndex).WidthFactor = CStr(dg.CurrentCell.Value)
+                    Case Else
+                        m_DxfConvertInfo.m_lstDxfStyle(e.RowIndex).Angle = CStr(dg.CurrentCell.Value)
+                End Select
+            Case "colDxfStylePrimaryFontName", "colDxfStyleBigFontName"
+                If dataGridViewTextBox IsNot Nothing Then
+                    RemoveHandler dataGridViewTextBox.KeyPress, AddressOf dataGridViewTextBoxFontName_KeyPress
+                    dataGridViewTextBox = Nothing
+                End If
+                If dg.Columns(e.ColumnIndex).Name = "colDxfStylePrimaryFontName" Then
+                    m_DxfConvertInfo.m_lstDxfStyle(e.RowIndex).PrimaryFontName = CStr(dg.CurrentCell.Value)
+                Else
+                    m_DxfConvertInfo.m_lstDxfStyle(e.RowIndex).BigFontName = CStr(dg.CurrentCell.Value)
+                End If
+        End Select
+    End Sub
 #End Region
 End Class

@@ -257,7 +257,7 @@ Partial Public Class SxfOutput
                 ' Ix is the row index, so the suffix runs 01 to 36: "0" & 3 gives "03", and "0" &
                 ' 12 gives "012", of which the last two characters keep "12".
                 Dim Num As String = "0" & (Ix + 1)
-                Path = IO.Path.GetDirectoryName(filePath) & "\" & IO.Path.GetFileNameWithoutExtension(filePath) & Num.Substring(Num.Length - 2) & IO.Path.GetExtension(filePath)
+                Path = IO.Path.Combine(IO.Path.GetDirectoryName(filePath), IO.Path.GetFileNameWithoutExtension(filePath) & Num.Substring(Num.Length - 2) & IO.Path.GetExtension(filePath))
             Else
                 Path = filePath
             End If
@@ -276,7 +276,7 @@ Partial Public Class SxfOutput
             ' page starts.
             Using Sxf As New SxfWrapper(If(Me.OutputType1Radio.Checked, SxfWrapper.E_OutputType.SFC, SxfWrapper.E_OutputType.P21))
 
-                Sxf.Version = If(Me.Version1Radio.Checked, SxfWrapper.E_FileVersion.Ver2, If(Me.Version2Radio.Checked, SxfWrapper.E_FileVersion.Ver3, SxfWrapper.E_FileVersion.Ver31))
+                Sxf.Version = If(Me.Version1Radio.Checked, SxfWrapper.E_FileVersion.V2, If(Me.Version2Radio.Checked, SxfWrapper.E_FileVersion.V3, SxfWrapper.E_FileVersion.V3_1))
                 Sxf.Path = Path
                 Sxf.Initialize()
 
@@ -438,8 +438,8 @@ Partial Public Class SxfOutput
     ''' <remarks></remarks>
     Private Shared Function CorrectAngleDo(ByVal angle As Double) As Double
         Dim TWICE_PI As Double = 2 * Math.PI
-        ' Turns radians into degrees: -π/2 becomes 3π/2 and then 270. Text angles are written in
-        ' degrees, arc angles in radians.
+        ' Turns radians into degrees: -π/2 becomes 3π/2 and then 270. Text and arc angles are
+        ' written in degrees.
         Return ((angle + If(angle < 0, TWICE_PI, 0.0)) Mod TWICE_PI) * 180.0 / Math.PI
     End Function
 
@@ -576,12 +576,12 @@ Partial Public Class SxfOutput
 
                 arc.radius = DrwTbl3.Prm3 / TBAI
 
-                ''左回りの円弧とし、開始・終了角度をラジアンに補正する
+                ''左回りの円弧とし、開始・終了角度を度に補正する
                 arc.direction = SxfWrapper.E_RotationDirection.Left
-                ' Prm4 and Prm5 hold the start and end angles in degrees; the arc runs
-                ' counter-clockwise from start to end.
-                arc.start_angle = CorrectAngle(DrwTbl3.Prm4)
-                arc.end_angle = CorrectAngle(DrwTbl3.Prm5)
+                ' Prm4 holds the start angle and Prm5 the sweep, both in radians; the arc runs
+                ' counter-clockwise from start to start + sweep, written in degrees.
+                arc.start_angle = CorrectAngleDo(DrwTbl3.Prm4)
+                arc.end_angle = CorrectAngleDo(DrwTbl3.Prm4 + DrwTbl3.Prm5)
 
                 Features.Add(arc)
 
@@ -681,7 +681,7 @@ Partial Public Class SxfOutput
 
         If IO.Path.GetExtension(Path).ToUpper() <> "." & Ext Then
             ' Here the old extension is replaced, and only when it differs ignoring case.
-            Me.PathText.Text = IO.Path.GetDirectoryName(Path) & "\" & IO.Path.GetFileNameWithoutExtension(Path) & "." & Ext
+            Me.PathText.Text = IO.Path.Combine(IO.Path.GetDirectoryName(Path), IO.Path.GetFileNameWithoutExtension(Path) & "." & Ext)
         End If
 
     End Sub
