@@ -30,7 +30,7 @@ Public Class BoxDraw2D
       Dim w As New DrawWriter(output, "構造図 " & p.Title, scl)
       Dim u As Double = scl
 
-      w.BeginObject("断面図", 1, 0, 50, 80)
+      w.BeginObject("断面図", 1, 0, 50, 110)
       w.Rect(0, 0, Bo, Ho, FileInc.LY_OLINE)
       w.Rect(p.T, p.T, p.T + p.B, p.T + p.H, FileInc.LY_OLINE)
       w.HDim(0, p.T, 0, -10 * u)
@@ -43,7 +43,7 @@ Public Class BoxDraw2D
       w.VDim(0, Ho, -10 * u, -20 * u)
       w.CenterText(Bo / 2, -32 * u, "断面図", 5, FileInc.LY_OTHER)
 
-      w.BeginObject("側面図", 1, 0, 50 + Bo / scl + 50, 80)
+      w.BeginObject("側面図", 1, 0, 50 + Bo / scl + 50, 110)
       w.Rect(0, 0, p.L, Ho, FileInc.LY_OLINE)
       w.Line(0, p.T, p.L, p.T, FileInc.LY_OLINE, lt:=2)
       w.Line(0, p.T + p.H, p.L, p.T + p.H, FileInc.LY_OLINE, lt:=2)
@@ -76,7 +76,7 @@ Public Class BoxDraw2D
       Dim u As Double = scl
 
       ' 1: bar section
-      w.BeginObject("配筋断面図", 1, 0, 50, 90)
+      w.BeginObject("配筋断面図", 1, 0, 50, 100)
       w.Rect(0, 0, m.Bo, m.Ho, FileInc.LY_OLINE)
       w.Rect(p.T, p.T, p.T + p.B, p.T + p.H, FileInc.LY_OLINE)
       Dim r As Double = 0

@@ -173,6 +173,9 @@ Public Class BoxInputPlugin
 
    Public Function Print(ByRef data As Object, ByRef baseData As InputBaseData, nPrinterPath As String, Optional isDirect As Boolean = False) As Boolean Implements IInput.Print
       Dim lines As List(Of String) = PrintLines(TryCast(data, BoxInput))
+      ' Mono reports a missing printer only in its own message box, so that case goes
+      ' straight to the image preview below.
+      If Not isDirect AndAlso PrinterSettings.InstalledPrinters.Count = 0 Then Return ShowPageImage(lines)
       Try
          Using doc As New PrintDocument
             doc.DocumentName = GetApplicationTitle()
@@ -191,7 +194,6 @@ Public Class BoxInputPlugin
             MsgBox("印刷できません。" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
             Return False
          End If
-         ' no printer installed: the same page as an image
          Return ShowPageImage(lines)
       End Try
    End Function
