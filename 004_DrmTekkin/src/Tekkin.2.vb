@@ -76,7 +76,7 @@ Partial Public Class Tekkin
             For figNo = 1 To 89
                 ' When the list has no entry for this number, img keeps the previously loaded
                 ' icon, or Nothing if none has been loaded yet.
-                If tek.Tek.Count > figNo Then
+                If tek.Tek.Count >= figNo Then
                     img = Image.FromStream(asm.GetManifestResourceStream("DrmTekkin." & tek.Tek(figNo - 1).icon & ".ICO"))
                 End If
                 item = New GrapeCity.Win.Editors.ListItem(New Object() {New GrapeCity.Win.Editors.SubItem(figNo), New GrapeCity.Win.Editors.SubItem(img)})
