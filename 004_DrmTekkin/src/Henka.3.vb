@@ -155,6 +155,9 @@ Partial Public Class Henka
         Call CreateHenkaData(l, k, j, i)
         Dim color As System.Drawing.Color = FigPicture.BackColor
         Call DrawHenkaHyo(vec, 3, FigPicture.CreateGraphics(), color)
+        ' PreView draws and prints through these, as after the preview button.
+        HenkaH = Me
+        PrevData = 2
         Dim PrevForm As New PreView(2)
         PrevForm.bPrint = True
         PrevForm.WindowState = System.Windows.Forms.FormWindowState.Maximized

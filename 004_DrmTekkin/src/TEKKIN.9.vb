@@ -491,7 +491,7 @@ Partial Public Class Tekkin
                         Next K
                         OP.x = LPos.x - ListD(1, 6).HWIT * VSC / 2
                         OP.y = LPos.y + 0.5 * VSC
-                        If SCF = 1 And PL = 3 Then
+                        If SCF = 1 Or SCF = 3 Then
                             Call DrawFont(dp, OP, CH1, 0, color3, "小計", SCF, PreView)
                         ElseIf SCF = 2 Then
                             Call NSetPrmText(rev_pcg_file, SW, 14, 3, 0, 0, LSCol(1, 3), OP.x, OP.y, DataH, DataH, 0, "小計")

@@ -92,7 +92,7 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
             Case 3
                 ClipData = New ClipBoard
                 If GridCtrl = 1 Then
-                    col = Hyo.ColumnCount - 1
+                    col = Hyo.ColumnCount
                     Start1 = Hyo.ActiveRowIndex
                     End1 = Start1
                     Start1 = Hyo.Models.Selection.AnchorRow
@@ -100,9 +100,9 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                     For i = Start1 To End1
                         TekkinLine = New ClipBoard.T_TekkinLine
                         For j = 1 To col
-                            ' Lines is indexed from 1 while sheet columns start at 0. Str$ adds a
-                            ' leading space before positive numbers, which Trim$ removes.
-                            TekkinLine.Lines(j) = Trim$(Str$(Hyo.GetValue(i, j - 1)))
+                            ' Lines is indexed from 1 while sheet columns start at 0. CStr also takes
+                            ' the text of the mark column.
+                            TekkinLine.Lines(j) = Trim$(CStr(Hyo.GetValue(i, j - 1)))
                         Next j
                         ClipData.TekkinClip.Add(TekkinLine)
                     Next i
@@ -115,7 +115,7 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                     For i = Start1 To End1
                         HenkaLine = New ClipBoard.T_HenkaLine
                         For j = 1 To LSCols
-                            HenkaLine.Lines(j) = Trim$(Str$(Hyo.GetValue(i, j - 1)))
+                            HenkaLine.Lines(j) = Trim$(CStr(Hyo.GetValue(i, j - 1)))
                         Next j
                         ClipData.HenkaClip.Add(HenkaLine)
                     Next i
@@ -146,17 +146,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                                     ' Val returns 0 for text that does not start with a number.
                                     Hyo.SetValue(i, j - 1, Val(st))
                                 Case 2
-                                    ' The mark column keeps only the text before the first digit
-                                    ' from 1 to 9 found after the first character: "A12" becomes
-                                    ' "A" and "B03" becomes "B0". If no such digit exists, the
-                                    ' cell is left unchanged.
-                                    For ii = 1 To Len(st)
-                                        st1 = Mid(st, ii, 1)
-                                        If ii > 1 And (st1 >= "1" And st1 <= "9") Then
-                                            Hyo.SetValue(i, j - 1, Microsoft.VisualBasic.Left(st, ii - 1))
-                                            Exit For
-                                        End If
-                                    Next ii
+                                    ' The mark column takes the whole text, mark and number ("A12").
+                                    Hyo.SetValue(i, j - 1, st)
                                 Case 3
                                     Hyo.SetValue(i, j - 1, Val(st))
                                 Case 4
@@ -185,11 +176,11 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                     End1 = Hyo.Models.Selection.LeadRow
                     cnt2 = 0
                     For i = Start1 To End1
-                        If cnt2 > ClipData2.HenkaClip.Count Then
+                        If cnt2 >= ClipData2.HenkaClip.Count Then
                             Exit For
                         End If
                         For j = 1 To LSCols
-                            Hyo.SetValue(i, j, Value)
+                            Hyo.SetValue(i, j - 1, ClipData2.HenkaClip(cnt2).Lines(j))
                         Next j
                         cnt2 = cnt2 + 1
                     Next i
@@ -347,6 +338,9 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
         BackColor = FigPicture.BackColor
         DrawTekkinHyo(CadData, 3, g, BackColor)
 
+        ' PreView draws and prints through these, as after the preview button.
+        TekkinH = Me
+        PrevData = 1
         PreViewForm = New PreView(1)
         PreViewForm.bPrint = True
         PreViewForm.WindowState = System.Windows.Forms.FormWindowState.Maximized
