@@ -109,6 +109,27 @@ Public Class TekkinTests
    End Sub
 
    <Fact>
+   Public Sub CopyAndPasteRow_TakeTheWholeRow()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         sheet.SetValue(0, 9, "1")
+         sheet.SetActiveCell(0, 1)
+         frm.EditButtons(sheet, 1, 3, Nothing, EventArgs.Empty)
+         sheet.SetActiveCell(1, 1)
+         frm.EditButtons(sheet, 1, 4, Nothing, EventArgs.Empty)
+
+         Assert.Equal("S1", sheet.GetValue(1, 1))
+         Assert.Equal(9350.0, CDbl(sheet.GetValue(1, 3)))
+         Assert.Equal(1.0, CDbl(sheet.GetValue(1, 9)))
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
    Public Sub StartWithoutBars_Refuses()
       Dim path As String = System.IO.Path.GetTempFileName()
       FileInc.FileSave(path, Drawing(False))
