@@ -73,9 +73,8 @@ Public Class PreView
     Private Sub btPrintSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrintSetting.Click
         Dim dlg As New PageSetupDialog
 
-        ' The dialog gets a new PrintDocument, not pd, so its choices reach m_nPrintInfo only; pd
-        ' keeps its own page settings.
-        dlg.Document = New PrintDocument()
+        ' The dialog edits pd, the document that is printed.
+        dlg.Document = pd
 
         If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             SetPrintInfo(dlg)           'プリンタ設定
