@@ -127,7 +127,8 @@ Public Class BoxModel
       Dim unit() As Double = {1, 5, 10, 50}
       For Each row As BarRow In rows
          row.Length = RoundBy(row.Length, unit(Clamp(bd.iTTani, 0, 3)), bd.iTMaru)
-         row.UnitMass = Math.Round(0.00785 * Math.PI / 4 * NominalDia(row.Dia) ^ 2, 3)
+         ' nominal area to 4 significant digits, mass per metre (7.85 t/m3) to 3
+         row.UnitMass = RoundSig(RoundSig(Math.PI / 4 * NominalDia(row.Dia) ^ 2, 4) * 0.00785, 3)
          row.BarMass = RoundDigits(row.Length / 1000 * row.UnitMass, bd.iOneKeta, bd.iOneMaru)
          row.Mass = RoundDigits(row.BarMass * row.Count, bd.iJKeta, bd.iJMaru)
       Next
@@ -140,6 +141,11 @@ Public Class BoxModel
       If ms IsNot Nothing AndAlso ms.nTekkin IsNot Nothing Then m = TryCast(ms.nTekkin(D), InputMageSizeData.MageSize)
       If m Is Nothing Then Throw New DrmException("曲げ寸法が未定義です: D" & D)
       Return m.R
+   End Function
+
+   Private Shared Function RoundSig(v As Double, n As Integer) As Double
+      Dim unit As Double = 10 ^ (Math.Floor(Math.Log10(v)) - n + 1)
+      Return Math.Round(Math.Round(v / unit) * unit, 6)
    End Function
 
    Private Shared Function Clamp(v As Integer, lo As Integer, hi As Integer) As Integer
