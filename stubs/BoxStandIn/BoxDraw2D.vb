@@ -115,7 +115,7 @@ Public Class BoxDraw2D
       ' 2: bending shapes, schematic, one cell of 80 x 48 paper mm each
       w.BeginObject("加工図", 1, 0, 50 + m.Bo / scl + 80, 250)
       For i As Integer = 0 To rows.Count - 1
-         Bending(w, rows(i), 0, -i * 50 * u, u, bd)
+         Bending(w, rows(i), 0, -i * 50 * u, u)
       Next
 
       ' 3: title
@@ -173,7 +173,7 @@ Public Class BoxDraw2D
 
    ' The bending shape of one bar in a cell whose top-left is (x0, y0): lines on layer 11 with
    ' pen 2 (read by CreateTekiyouTbl), leg lengths on layer 12, the label with codes 25-29.
-   Private Sub Bending(w As DrawWriter, row As BarRow, x0 As Double, y0 As Double, u As Double, bd As InputBaseData)
+   Private Sub Bending(w As DrawWriter, row As BarRow, x0 As Double, y0 As Double, u As Double)
       Dim pen As Integer = FileInc.PEN2
       Dim top As Double = y0 - 12 * u
       Dim h As Double = 3
