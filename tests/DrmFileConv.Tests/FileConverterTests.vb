@@ -1,10 +1,16 @@
 Imports System.Text
 
 Public Class FileConverterTests
+   Implements IDisposable
+
    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "DrmFileConvTests-" & Guid.NewGuid().ToString("N"))
 
    Public Sub New()
       Directory.CreateDirectory(Dir)
+   End Sub
+
+   Public Sub Dispose() Implements IDisposable.Dispose
+      Directory.Delete(Dir, True)
    End Sub
 
    ''' <summary>
