@@ -429,7 +429,7 @@ Public Class DrawProc
                g.DrawArc(pen, xf.X(ox + r.Prm1) - rad, xf.Y(oy + r.Prm2) - rad, rad * 2, rad * 2,
                          CSng(-r.Prm4 * 180 / PI), CSng(-r.Prm5 * 180 / PI))
             End Using
-         Case 2 '文字（左下基準、角度Prm3、高さPrm4は用紙mm、幅比Prm5）
+         Case 2 '文字（左下基準、角度Prm3、高さPrm4と文字幅Prm5は用紙mm）
             DrawText(g, xf, r, ox, oy)
       End Select
    End Sub
@@ -445,7 +445,7 @@ Public Class DrawProc
             Dim state As GraphicsState = g.Save()
             g.TranslateTransform(xf.X(ox + r.Prm1), xf.Y(oy + r.Prm2))
             g.RotateTransform(CSng(-r.Prm3 * 180 / PI))
-            If r.Prm5 > 0 And r.Prm5 <> 1 Then g.ScaleTransform(CSng(r.Prm5), 1)
+            If r.Prm5 > 0 And r.Prm4 > 0 And r.Prm5 <> r.Prm4 Then g.ScaleTransform(CSng(r.Prm5 / r.Prm4), 1)
             ' ベースラインを基準点に合わせる
             Dim ff As FontFamily = font.FontFamily
             Dim ascent As Single = CSng(em * ff.GetCellAscent(FontStyle.Regular) / ff.GetEmHeight(FontStyle.Regular))

@@ -313,7 +313,7 @@ Friend Class DrawWriter
    ''' <summary>A text at its baseline start; h in paper mm. Returns the x just after it.</summary>
    Public Function Text(x As Double, y As Double, s As String, h As Double, layer As Integer, Optional ang As Double = 0, Optional bango As Integer = 0,
                         Optional no As Integer = 0, Optional syu As Integer = 0, Optional g As Integer = 0) As Double
-      F.PrmDrwTblSet(m_obj, 2, CByte(layer), CByte(syu), bango, no, 0, 0, x, y, ang, h, 1, s, g, FileInc.DRAW_PARAM.MOJI, 0)
+      F.PrmDrwTblSet(m_obj, 2, CByte(layer), CByte(syu), bango, no, 0, 0, x, y, ang, h, h, s, g, FileInc.DRAW_PARAM.MOJI, 0)
       Return x + Width(s, h)
    End Function
 
@@ -344,7 +344,7 @@ Friend Class DrawWriter
       Line(x1 - u, yDim - u, x1 + u, yDim + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Line(x2 - u, yDim - u, x2 + u, yDim + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Dim s As String = (x2 - x1).ToString("0")
-      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, (x1 + x2) / 2 - Width(s, 2.5) / 2, yDim + u, 0, 2.5, 1, s, g, dp, 0)
+      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, (x1 + x2) / 2 - Width(s, 2.5) / 2, yDim + u, 0, 2.5, 2.5, s, g, dp, 0)
    End Sub
 
    ''' <summary>A vertical dimension of y1..y2 measured from the line x = xFrom, drawn at x = xDim.</summary>
@@ -357,7 +357,7 @@ Friend Class DrawWriter
       Line(xDim - u, y1 - u, xDim + u, y1 + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Line(xDim - u, y2 - u, xDim + u, y2 + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Dim s As String = (y2 - y1).ToString("0")
-      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, xDim - u, (y1 + y2) / 2 - Width(s, 2.5) / 2, Math.PI / 2, 2.5, 1, s, g, dp, 0)
+      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, xDim - u, (y1 + y2) / 2 - Width(s, 2.5) / 2, Math.PI / 2, 2.5, 2.5, s, g, dp, 0)
    End Sub
 
    ''' <summary>Element counts per object, then the extents.</summary>
