@@ -79,6 +79,8 @@ Partial Public Class Henka
         Dim color As System.Drawing.Color = FigPicture.BackColor
         Call DrawHenkaHyo(vec, 2, FigPicture.CreateGraphics(), color)
         Call ReplaceHenkaHyo(WkTekTbl(TekBango).TekkinBango)
+        ' Saved, as CreateHenkaData saves, so that its next reload keeps this table.
+        DrmInterface.FileInc.FileSave(m_XmlFile, m_FileInc)
         Me.Close()
 
         ' Cleared so the unsaved-changes prompt in CancelButton_Click is not shown.
@@ -410,7 +412,8 @@ Partial Public Class Henka
         ' are saved at the end.
         DrmInterface.FileInc.FileLoad(m_XmlFile, m_FileInc)
 
-        hensaki = m_FileInc.HenkaTbl
+        ' Only this bar's rows are rewritten by grid position; rows of other bars stay as they are.
+        hensaki = m_FileInc.HenkaTbl.FindAll(Function(h) h.TekkinNo = WkTekTbl(TekBango).TekkinBango)
         sumleng = 0
         sumKei = 0
         fileNo = FreeFile()
@@ -433,7 +436,7 @@ Partial Public Class Henka
                 For row = 1 To endRow
                     ' Grows the stored table when the grid has more rows than the project file.
                     If row > hensaki.Count Then
-                        hensaki.Add(New DrmInterface.FileInc.T_HenkaTbl)
+                        hensaki.Add(New DrmInterface.FileInc.T_HenkaTbl With {.TekkinNo = WkTekTbl(TekBango).TekkinBango})
                     End If
                     ' Rows are renumbered by grid position, so after a sort the stored order
                     ' follows the grid.

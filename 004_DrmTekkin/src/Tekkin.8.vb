@@ -180,7 +180,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                             Exit For
                         End If
                         For j = 1 To LSCols
-                            Hyo.SetValue(i, j - 1, ClipData2.HenkaClip(cnt2).Lines(j))
+                            ' An empty copied cell stays empty: "" is no number for the length columns.
+                            Hyo.SetValue(i, j - 1, IIf(ClipData2.HenkaClip(cnt2).Lines(j) = "", Nothing, ClipData2.HenkaClip(cnt2).Lines(j)))
                         Next j
                         cnt2 = cnt2 + 1
                     Next i

@@ -26,9 +26,13 @@ Public Class TekkinTests
       Return f
    End Function
 
-   Private Shared Function Member(frm As Tekkin, name As String) As Object
-      Return GetType(Tekkin).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)
+   Private Shared Function Member(frm As Form, name As String) As Object
+      Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)
    End Function
+
+   Private Shared Sub Click(frm As Form, handler As String)
+      frm.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {frm, EventArgs.Empty})
+   End Sub
 
    ' The form as the program opens it. The test host's own argument is no FileInc, so the
    ' constructor keeps the drawing set here, as it keeps any drawing it cannot replace.
@@ -154,6 +158,131 @@ Public Class TekkinTests
          Assert.Equal(1, p.ExitCode)
       End Using
       File.Delete(path)
+   End Sub
+
+   ' The Henka dialog of the first bar with the given rows (mark, diameter, count, a, b).
+   Private Shared Function OpenHenka(path As String, ParamArray rows()() As Object) As Henka
+      TekBango = 0
+      Dim h As New Henka()
+      h.Show()
+      Application.DoEvents()
+      ' The dialog's first use of the main form's default instance reads the host's arguments.
+      m_XmlFile = path
+      Dim sheet As FarPoint.Win.Spread.SheetView = Member(h, "HenkaGridSheet")
+      sheet.AddRows(0, rows.Length)
+      For r As Integer = 0 To rows.Length - 1
+         For c As Integer = 0 To 4
+            sheet.SetValue(r, c, rows(r)(c))
+         Next
+         sheet.SetValue(r, 9, rows(r)(3) + rows(r)(4))
+      Next
+      Return h
+   End Function
+
+   <Fact>
+   Public Sub HenkaOK_WritesTheBarsRowsBackAndKeepsOtherBars()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      m_FileInc.HenkaTblSet(1, 2, 13, 1, 2, 700, 0, 0, 0, 0)
+      FileInc.FileSave(path, m_FileInc)
+      Dim h As Henka = OpenHenka(path, {"S1-1", 16, 4, 1000, 200}, {"S1-2", 16, 6, 1200, 200})
+      Try
+         Answer(DialogResult.Yes)
+         Click(h, "OKButton_Click")
+
+         Dim saved As New FileInc
+         Assert.True(FileInc.FileLoad(path, saved))
+         Assert.Equal(3, saved.HenkaTbl.Count)
+         Dim other = saved.HenkaTbl.Single(Function(r) r.TekkinNo = 2)
+         Assert.Equal(13, other.TekkinKei)
+         Assert.Equal(700.0F, other.TekkinTyouA)
+         Dim bar = saved.HenkaTbl.Where(Function(r) r.TekkinNo = 1).ToList()
+         Assert.Equal({1000.0F, 1200.0F}, bar.Select(Function(r) r.TekkinTyouA))
+         Assert.Equal({4.0F, 6.0F}, bar.Select(Function(r) r.TekkinKOTEI))
+         Assert.All(bar, Sub(r) Assert.Equal(16, r.TekkinKei))
+      Finally
+         h.Dispose()
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub HenkaSort_OrdersRowsByLength()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Dim h As Henka = OpenHenka(path, {"S1-1", 16, 4, 1000, 200}, {"S1-2", 16, 6, 1200, 200}, {"S1-3", 16, 2, 800, 200})
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(h, "HenkaGridSheet")
+         Answer(DialogResult.Yes)
+         Click(h, "SortDescButton_Click")
+         Assert.Equal({"S1-2", "S1-1", "S1-3"}, Enumerable.Range(0, 3).Select(Function(r) CStr(sheet.GetValue(r, 0))))
+         Answer(DialogResult.Yes)
+         Click(h, "SortAscButton_Click")
+         Assert.Equal({"S1-3", "S1-1", "S1-2"}, Enumerable.Range(0, 3).Select(Function(r) CStr(sheet.GetValue(r, 0))))
+      Finally
+         h.Dispose()
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub HenkaButton_RefusesBarNumbers0And9000()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         sheet.SetActiveCell(0, 1)
+         For Each number As Integer In {0, 9000}
+            sheet.SetValue(0, 0, number)
+            ' The warning is answered; a dialog of any other kind would be a Henka that opened.
+            Dim shown As String = ""
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                  For Each f As Form In Application.OpenForms
+                                     If f.Modal Then shown = f.GetType().Name : t.Stop() : f.Close() : Return
+                                  Next
+                               End Sub
+            t.Start()
+            Click(frm, "HenkaButton_Click")
+            Assert.Equal("MessageBoxForm", shown)
+         Next
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub Decide_StoresTheShapeForTheBar()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         sheet.SetActiveCell(1, 1)
+         ' Shape 2 of tekiyo.xml (L: 10, turn 90, 4), shipped beside the program, as a double-click
+         ' on the list draws it.
+         UtlPath = System.IO.Path.GetDirectoryName(GetType(Tekkin).Assembly.Location)
+         GetType(Tekkin).GetMethod("ReadTekFigure", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {2})
+         Answer(DialogResult.Yes)
+         Click(frm, "DecideButton_Click")
+
+         DPN = 0
+         frm.ReadTekFigData(2)
+         Assert.Equal(2, DPN)
+         Assert.Equal({1, 1}, {CInt(DPT(1).FDT), CInt(DPT(2).FDT)})
+         ' The two legs meet, and the second is 0.4 of the first, at a right angle.
+         Assert.Equal(DPT(1).FP1, DPT(2).FX1, 6)
+         Assert.Equal(DPT(1).FP2, DPT(2).FY1, 6)
+         Dim l1 As Double = Math.Sqrt((DPT(1).FP1 - DPT(1).FX1) ^ 2 + (DPT(1).FP2 - DPT(1).FY1) ^ 2)
+         Dim l2 As Double = Math.Sqrt((DPT(2).FP1 - DPT(2).FX1) ^ 2 + (DPT(2).FP2 - DPT(2).FY1) ^ 2)
+         Assert.Equal(0.4, l2 / l1, 6)
+         Assert.Equal(0.0, (DPT(1).FP1 - DPT(1).FX1) * (DPT(2).FP1 - DPT(2).FX1) + (DPT(1).FP2 - DPT(1).FY1) * (DPT(2).FP2 - DPT(2).FY1), 6)
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
    End Sub
 
 End Class
