@@ -143,12 +143,21 @@ Public Class PreView
         e.Graphics.DrawLine(pen, 0, 0, 1000, 1000)
 
         Dim setcv As CadVector
+        Dim g As Graphics = e.Graphics
+        Dim page As Bitmap = Nothing
+        ' The table is fitted to VisibleClipBounds, which Mono leaves empty on a printer page: it
+        ' is then drawn on a bitmap of the paper as set (3 pixels to the 1/100 inch), then printed.
+        If g.VisibleClipBounds.IsEmpty Then
+            page = New Bitmap(m_nPrintInfo.nWidth * 3, m_nPrintInfo.nHeight * 3)
+            g = Graphics.FromImage(page)
+        End If
         ' Chooses by PrevData, not by the prevType given to New.
         If PrevData = 1 Then                                                        '鉄筋拾い表
-            TekkinH.DrawTekkinHyo(setcv, 1, e.Graphics, Color.White)
+            TekkinH.DrawTekkinHyo(setcv, 1, g, Color.White)
         ElseIf PrevData = 2 Then
-            HenkaH.DrawHenkaHyo(setcv, 1, e.Graphics, Color.White)
+            HenkaH.DrawHenkaHyo(setcv, 1, g, Color.White)
         End If
+        If page IsNot Nothing Then e.Graphics.DrawImage(page, 0, 0, m_nPrintInfo.nWidth, m_nPrintInfo.nHeight)
     End Sub
 
 

@@ -20,6 +20,7 @@ Public Class TekkinTests
       f.TekiyouTblSet(1, 1, 0, 0, 9350, 0, 0)
       f.TekiyouTblSet(2, 1, 0, 0, 1000, 0, 0)
       f.TekiyouTblSet(2, 1, 1000, 0, 1000, 800, 0)
+      f.RecVol.Scl = 20
       f.RecVol.TekkinTblVol = f.TekkinTbl.Count
       f.RecVol.KanriTblVol = f.KanriTbl.Count
       f.RecVol.PrmDrwTblVol = f.PrmDrwTbl.Count
@@ -154,6 +155,33 @@ Public Class TekkinTests
          Assert.Equal(1, p.ExitCode)
       End Using
       File.Delete(path)
+   End Sub
+
+   ' Printing needs a printer (stubs/print-setup.sh); the page goes to a file here.
+   <Fact>
+   Public Sub Print_DrawsTheTableOnThePage()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Dim ps As String = path & ".ps"
+      Try
+         frm.CreateTekkinData()
+         TekkinH = frm
+         PrevData = 1
+         Using pv As New PreView(1)
+            pv.Show()
+            Dim pd As System.Drawing.Printing.PrintDocument = GetType(PreView).GetField("pd", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(pv)
+            pd.PrintController = New System.Drawing.Printing.StandardPrintController
+            pd.PrinterSettings.PrintToFile = True
+            pd.PrinterSettings.PrintFileName = ps
+            pd.Print()
+         End Using
+         ' The page as PostScript: about 1 KB when it is blank, well over 50 KB with the table on it.
+         Assert.True(New FileInfo(ps).Length > 50000)
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+         File.Delete(ps)
+      End Try
    End Sub
 
 End Class
