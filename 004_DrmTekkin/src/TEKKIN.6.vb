@@ -306,6 +306,7 @@ Partial Public Class Tekkin
         SortButton.Enabled = False
         Me.Enabled = False
         For i As Integer = 0 To TekkinGridSheet.RowCount - 1
+            TekkinGridSheet.Cells(i, 3).Value = TekRound(Val(TekkinGridSheet.Cells(i, 3).Value), TekLenFlg)
             TekkinGridSheet.Cells(i, 5).Value = SDWeight(CInt(TekkinGridSheet.Cells(i, 2).Value))
             ' Column 6 is column 3 times the unit weight divided by 1000. Example: 2500 × 1.56 /
             ' 1000 = 3.9 before rounding.
@@ -336,6 +337,7 @@ Partial Public Class Tekkin
         ' The settings are taken from the screen first, so the saved values match what is shown.
         SetIniData01()      '鉄筋表画面表示内容を退避
         ListIniSave01()     '鉄筋集計表画面表示内容を保存
+        SetHeader()         '列見出しも保存した項目名に
     End Sub
 
     Private Sub SetIniData01()
@@ -360,12 +362,18 @@ Partial Public Class Tekkin
         End If
         GetRadio(LKeta(4), Keta2Opts)
         '項目名と行高と最大列数
+        For i = 1 To 8
+            ListD(1, i).HWIT = Val(ItemGridSheet.Cells(i - 1, 0).Value)    ' 列幅
+            ListD(1, i).HST1 = RTrim(ItemGridSheet.Cells(i - 1, 1).Value)
+            ListD(1, i).HST2 = RTrim(ItemGridSheet.Cells(i - 1, 2).Value)
+            ListWT += ListD(1, i).HWIT
+        Next
         ListH(1, 1) = NumBuf(2).Value * 10
         ListH(1, 2) = NumBuf(3).Value * 10
         ListH(1, 3) = NumBuf(4).Value * 10
         ListN1 = NumBuf(5).Value
         ListN2 = NumBuf(6).Value
-        ' ListWT is never changed from 0, so this always shows "0.0".
+        ' ListWT is the sum of the column widths, as LoadSettingGrid shows it.
         ListWidth.Text = Format(ListWT, "0.0")
         LSFntH(1, 1) = NumBuf(7).Value * 10
         LSFntH(1, 2) = NumBuf(8).Value * 10

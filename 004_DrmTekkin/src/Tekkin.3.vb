@@ -561,6 +561,9 @@ Partial Public Class Tekkin
         ' Any cell edit marks the schedule as unsaved for the Cancel prompt.
         bReqSavTek = True
 
+        '長さ→丸め単位で切り上げ
+        If e.Column = 3 Then TekkinGridSheet.Cells(e.Row, 3).Value = TekRound(Val(TekkinGridSheet.Cells(e.Row, 3).Value), TekLenFlg)
+
         '鉄筋符号変更→単位質量
         If e.Column = 2 Then
             ' The diameter indexes SDWeight directly, so it must lie within that array.
