@@ -523,6 +523,7 @@ Partial Public Class Tekkin
         If rep_flg = False Then m_SDWeight.Weight.Add(tobj)
 
         ClsSDWeight.FileSave(UtlPath & "\SDWeight.xml", m_SDWeight)
+        ReadWeightData(c)       ' 登録した単位質量で計算する
     End Sub
 
     Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelBtn.Click

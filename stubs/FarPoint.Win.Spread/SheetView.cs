@@ -383,6 +383,7 @@ namespace FarPoint.Win.Spread
 
       public void AddRows(int row, int count)
       {
+         EndEdit();
          row = Math.Max(0, Math.Min(row, RowCount));
          for (int i = 0; i < count; i++) RowList.Insert(row, new SpreadRow(this));
          Changed(true);
@@ -391,10 +392,14 @@ namespace FarPoint.Win.Spread
       public void RemoveRows(int row, int count)
       {
          if (row < 0 || row >= RowCount || count <= 0) return;
+         EndEdit();
          RowList.RemoveRange(row, Math.Min(count, RowCount - row));
          ClampActive();
          Changed(true);
       }
+
+      // A cell being edited keeps its text for the row it belongs to, not the row moved into its place.
+      void EndEdit() { if (Owner != null && Owner.IsCurrentCellInEditMode) Owner.EndEdit(); }
 
       /// <summary>Sorts whole rows by the values in one column, as the comparer orders them.</summary>
       public void SortRows(int column, bool ascending, bool unused, IComparer comparer)
@@ -408,6 +413,7 @@ namespace FarPoint.Win.Spread
             int order = comparer != null ? comparer.Compare(x, y) : Comparer.Default.Compare(x, y);
             return ascending ? order : -order;
          };
+         EndEdit();
          var sorted = RowList.OrderBy(r => r, Comparer<SpreadRow>.Create(byValue)).ToList();
          RowList.Clear();
          RowList.AddRange(sorted);

@@ -43,15 +43,20 @@ Public Class TekkinTests
       Return frm
    End Function
 
-   ' Answers the next message box with the given button, as a user would.
-   Private Shared Sub Answer(result As DialogResult)
+   ' Answers the next message boxes (count of them) with the given button, as a user would (Mono's
+   ' buttons carry only their text); a box without that button is closed. Gives back their captions.
+   Private Shared Function Answer(result As DialogResult, Optional count As Integer = 1) As List(Of String)
+      Dim captions As New List(Of String)
+      Dim seen As New List(Of Form)
       Dim t As New Timer With {.Interval = 200}
       AddHandler t.Tick, Sub()
                             For Each f As Form In Application.OpenForms
-                               If f.GetType().Name <> "MessageBoxForm" Then Continue For
-                               t.Stop()
+                               If f.GetType().Name <> "MessageBoxForm" OrElse seen.Contains(f) Then Continue For
+                               seen.Add(f)
+                               captions.Add(f.Text)
+                               If seen.Count = count Then t.Stop()
                                For Each c As Control In f.Controls
-                                  If TypeOf c Is Button AndAlso CType(c, Button).DialogResult = result Then
+                                  If TypeOf c Is Button AndAlso (CType(c, Button).DialogResult = result Or c.Text = result.ToString()) Then
                                      CType(c, Button).PerformClick()
                                      Return
                                   End If
@@ -61,7 +66,19 @@ Public Class TekkinTests
                             Next
                          End Sub
       t.Start()
+      Return captions
+   End Function
+
+   Private Shared Sub Click(frm As Tekkin, handler As String)
+      GetType(Tekkin).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {frm, EventArgs.Empty})
    End Sub
+
+   ' A folder for the files the program keeps beside itself (SDWeight.xml, DRAFTMAN.INI).
+   Private Shared Function UtlFolder() As String
+      UtlPath = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
+      Directory.CreateDirectory(UtlPath)
+      Return UtlPath
+   End Function
 
    <Fact>
    Public Sub GridEdit_RecomputesUnitAndTotalMass()
@@ -92,7 +109,7 @@ Public Class TekkinTests
       Dim frm As Tekkin = Open(True, path)
       Try
          Answer(DialogResult.No)
-         GetType(Tekkin).GetMethod("OKButton_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {frm, EventArgs.Empty})
+         Click(frm, "OKButton_Click")
          Assert.Equal(0, Environment.ExitCode)
 
          Dim saved As New FileInc
@@ -155,6 +172,145 @@ Public Class TekkinTests
          Assert.Equal(1, p.ExitCode)
       End Using
       File.Delete(path)
+   End Sub
+
+   <Fact>
+   Public Sub InsertClearAndDeleteRows()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         CType(Member(frm, "SelectRowButton"), ToolStripButton).PerformClick()    ' 選択
+         sheet.SetActiveCell(0, 1)
+         Answer(DialogResult.Yes)
+         frm.EditButtons(sheet, 1, 1, Nothing, EventArgs.Empty)
+         Assert.Equal(3, sheet.RowCount)
+         Assert.Null(sheet.GetValue(0, 1))
+         Assert.Equal("S1", sheet.GetValue(1, 1))
+
+         sheet.SetActiveCell(1, 1)
+         Answer(DialogResult.Yes)
+         frm.EditButtons(sheet, 1, 2, Nothing, EventArgs.Empty)
+         Assert.Equal(3, sheet.RowCount)
+         Assert.Null(sheet.GetValue(1, 1))
+
+         sheet.SetActiveCell(0, 1)
+         Answer(DialogResult.Yes)
+         frm.EditButtons(sheet, 1, 0, Nothing, EventArgs.Empty)
+         Assert.Equal(2, sheet.RowCount)
+         Assert.Equal("H1", sheet.GetValue(1, 1))
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub Sort_MarkLettersDescendingThenNumbers()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         sheet.RowCount = 3
+         sheet.SetValue(2, 0, 3)
+         sheet.SetValue(0, 1, "H10")
+         sheet.SetValue(1, 1, "S1")
+         sheet.SetValue(2, 1, "H2")
+         frm.TekkinGridSort()
+         Assert.Equal({"S1", "H2", "H10"}, {sheet.GetValue(0, 1), sheet.GetValue(1, 1), sheet.GetValue(2, 1)})
+         Assert.Equal(3, CInt(sheet.GetValue(1, 0)))
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub UnitMass_SavedReloadedAndTotalledPerDiameter()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Dim folder As String = UtlFolder()
+      Try
+         ' The deformed-bar table of the shipped SDWeight.xml: D6, D10, D13, ... D13 is its third row.
+         ClsSDWeight.FileLoad(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(GetType(TekkinTests).Assembly.Location), "SDWeight.xml"), m_SDWeight)
+         frm.ReadWeightData("異形棒鋼")
+         frm.SetWeightGrid("異形棒鋼")
+         Dim weights As FarPoint.Win.Spread.SheetView = Member(frm, "WeightGridSheet")
+         CType(Member(frm, "WeightCombo"), ComboBox).Text = "試験用"
+         weights.SetValue(2, 0, 1.05)
+         Answer(DialogResult.Yes)
+         Click(frm, "WeightSave_Click")
+         Assert.Equal(1.05, SDWeight(13))
+
+         Dim saved As New ClsSDWeight
+         Assert.True(ClsSDWeight.FileLoad(System.IO.Path.Combine(folder, "SDWeight.xml"), saved))
+         Assert.Equal("試験用", saved.DefName)
+         Dim table = saved.Weight.Single(Function(w) w.name = "試験用")
+         Assert.Equal("1.05", table.items.Single(Function(i) i.key = "D13").val)
+
+         GetType(Tekkin).GetMethod("WeightGrid_CellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {frm, Nothing})
+         Assert.Equal("173.736", weights.GetValue(2, 1))
+         Assert.Equal("291.720", weights.GetValue(3, 1))
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+         Directory.Delete(folder, True)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub Settings_SavedReadBackAndUsed()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Dim folder As String = UtlFolder()
+      Try
+         CType(Member(frm, "Title"), TextBox).Text = "配筋表"
+         Dim items As FarPoint.Win.Spread.SheetView = Member(frm, "ItemGridSheet")
+         items.SetValue(2, 0, 40)
+         items.SetValue(2, 1, "延長")
+         CType(Member(frm, "LengOpt_5"), RadioButton).Checked = True
+         Answer(DialogResult.Yes)
+         Click(frm, "SaveButton_Click")
+
+         ' As at the next start.
+         ListTitle(1) = "" : ListD(1, 3).HST1 = "" : ListD(1, 3).HWIT = 0 : TekLenFlg = 0
+         frm.ListIniRead01()
+         Assert.Equal("配筋表", ListTitle(1))
+         Assert.Equal("延長", ListD(1, 3).HST1)
+         Assert.Equal(40.0F, ListD(1, 3).HWIT)
+         Assert.Equal(4, TekLenFlg)
+
+         ' A length entered is rounded up to the 100 mm chosen.
+         Dim grid As DataGridView = Member(frm, "TekkinGrid")
+         grid.CurrentCell = grid(3, 0)
+         grid.BeginEdit(True)
+         grid.EditingControl.Text = "9352"
+         grid.EndEdit()
+         Application.DoEvents()
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         Assert.Equal(9400.0, CDbl(sheet.GetValue(0, 3)))
+         Assert.StartsWith("延長", sheet.Columns(3).Label)
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+         Directory.Delete(folder, True)
+      End Try
+   End Sub
+
+   <Fact>
+   Public Sub OK_ReportsDuplicateBarNumbers()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         sheet.SetValue(1, 0, 1)
+         Dim captions As List(Of String) = Answer(DialogResult.No, 2)
+         Click(frm, "OKButton_Click")
+         Assert.Equal({"エラー", "確認"}, captions)
+      Finally
+         frm.Dispose()
+         File.Delete(path)
+      End Try
    End Sub
 
    ' Printing needs a printer (stubs/print-setup.sh); the page goes to a file here.
