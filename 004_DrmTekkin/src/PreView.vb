@@ -73,9 +73,8 @@ Public Class PreView
     Private Sub btPrintSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrintSetting.Click
         Dim dlg As New PageSetupDialog
 
-        ' The dialog gets a new PrintDocument, not pd, so its choices reach m_nPrintInfo only; pd
-        ' keeps its own page settings.
-        dlg.Document = New PrintDocument()
+        ' The dialog edits pd, the document that is printed.
+        dlg.Document = pd
 
         If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             SetPrintInfo(dlg)           'プリンタ設定
@@ -144,12 +143,21 @@ Public Class PreView
         e.Graphics.DrawLine(pen, 0, 0, 1000, 1000)
 
         Dim setcv As CadVector
+        Dim g As Graphics = e.Graphics
+        Dim page As Bitmap = Nothing
+        ' The table is fitted to VisibleClipBounds, which Mono leaves empty on a printer page: it
+        ' is then drawn on a bitmap of the paper as set (3 pixels to the 1/100 inch), then printed.
+        If g.VisibleClipBounds.IsEmpty Then
+            page = New Bitmap(m_nPrintInfo.nWidth * 3, m_nPrintInfo.nHeight * 3)
+            g = Graphics.FromImage(page)
+        End If
         ' Chooses by PrevData, not by the prevType given to New.
         If PrevData = 1 Then                                                        '鉄筋拾い表
-            TekkinH.DrawTekkinHyo(setcv, 1, e.Graphics, Color.White)
+            TekkinH.DrawTekkinHyo(setcv, 1, g, Color.White)
         ElseIf PrevData = 2 Then
-            HenkaH.DrawHenkaHyo(setcv, 1, e.Graphics, Color.White)
+            HenkaH.DrawHenkaHyo(setcv, 1, g, Color.White)
         End If
+        If page IsNot Nothing Then e.Graphics.DrawImage(page, 0, 0, m_nPrintInfo.nWidth, m_nPrintInfo.nHeight)
     End Sub
 
 

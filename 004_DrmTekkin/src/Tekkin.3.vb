@@ -523,6 +523,7 @@ Partial Public Class Tekkin
         If rep_flg = False Then m_SDWeight.Weight.Add(tobj)
 
         ClsSDWeight.FileSave(UtlPath & "\SDWeight.xml", m_SDWeight)
+        ReadWeightData(c)       ' 登録した単位質量で計算する
     End Sub
 
     Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelBtn.Click
@@ -560,6 +561,9 @@ Partial Public Class Tekkin
 
         ' Any cell edit marks the schedule as unsaved for the Cancel prompt.
         bReqSavTek = True
+
+        '長さ→丸め単位で切り上げ
+        If e.Column = 3 Then TekkinGridSheet.Cells(e.Row, 3).Value = TekRound(Val(TekkinGridSheet.Cells(e.Row, 3).Value), TekLenFlg)
 
         '鉄筋符号変更→単位質量
         If e.Column = 2 Then

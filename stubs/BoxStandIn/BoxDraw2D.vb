@@ -30,7 +30,7 @@ Public Class BoxDraw2D
       Dim w As New DrawWriter(output, "構造図 " & p.Title, scl)
       Dim u As Double = scl
 
-      w.BeginObject("断面図", 1, 0, 50, 80)
+      w.BeginObject("断面図", 1, 0, 50, 110)
       w.Rect(0, 0, Bo, Ho, FileInc.LY_OLINE)
       w.Rect(p.T, p.T, p.T + p.B, p.T + p.H, FileInc.LY_OLINE)
       w.HDim(0, p.T, 0, -10 * u)
@@ -43,7 +43,7 @@ Public Class BoxDraw2D
       w.VDim(0, Ho, -10 * u, -20 * u)
       w.CenterText(Bo / 2, -32 * u, "断面図", 5, FileInc.LY_OTHER)
 
-      w.BeginObject("側面図", 1, 0, 50 + Bo / scl + 50, 80)
+      w.BeginObject("側面図", 1, 0, 50 + Bo / scl + 50, 110)
       w.Rect(0, 0, p.L, Ho, FileInc.LY_OLINE)
       w.Line(0, p.T, p.L, p.T, FileInc.LY_OLINE, lt:=2)
       w.Line(0, p.T + p.H, p.L, p.T + p.H, FileInc.LY_OLINE, lt:=2)
@@ -76,7 +76,7 @@ Public Class BoxDraw2D
       Dim u As Double = scl
 
       ' 1: bar section
-      w.BeginObject("配筋断面図", 1, 0, 50, 90)
+      w.BeginObject("配筋断面図", 1, 0, 50, 100)
       w.Rect(0, 0, m.Bo, m.Ho, FileInc.LY_OLINE)
       w.Rect(p.T, p.T, p.T + p.B, p.T + p.H, FileInc.LY_OLINE)
       Dim r As Double = 0
@@ -115,7 +115,7 @@ Public Class BoxDraw2D
       ' 2: bending shapes, schematic, one cell of 80 x 48 paper mm each
       w.BeginObject("加工図", 1, 0, 50 + m.Bo / scl + 80, 250)
       For i As Integer = 0 To rows.Count - 1
-         Bending(w, rows(i), 0, -i * 50 * u, u, bd)
+         Bending(w, rows(i), 0, -i * 50 * u, u)
       Next
 
       ' 3: title
@@ -173,7 +173,7 @@ Public Class BoxDraw2D
 
    ' The bending shape of one bar in a cell whose top-left is (x0, y0): lines on layer 11 with
    ' pen 2 (read by CreateTekiyouTbl), leg lengths on layer 12, the label with codes 25-29.
-   Private Sub Bending(w As DrawWriter, row As BarRow, x0 As Double, y0 As Double, u As Double, bd As InputBaseData)
+   Private Sub Bending(w As DrawWriter, row As BarRow, x0 As Double, y0 As Double, u As Double)
       Dim pen As Integer = FileInc.PEN2
       Dim top As Double = y0 - 12 * u
       Dim h As Double = 3
@@ -313,7 +313,7 @@ Friend Class DrawWriter
    ''' <summary>A text at its baseline start; h in paper mm. Returns the x just after it.</summary>
    Public Function Text(x As Double, y As Double, s As String, h As Double, layer As Integer, Optional ang As Double = 0, Optional bango As Integer = 0,
                         Optional no As Integer = 0, Optional syu As Integer = 0, Optional g As Integer = 0) As Double
-      F.PrmDrwTblSet(m_obj, 2, CByte(layer), CByte(syu), bango, no, 0, 0, x, y, ang, h, 1, s, g, FileInc.DRAW_PARAM.MOJI, 0)
+      F.PrmDrwTblSet(m_obj, 2, CByte(layer), CByte(syu), bango, no, 0, 0, x, y, ang, h, h, s, g, FileInc.DRAW_PARAM.MOJI, 0)
       Return x + Width(s, h)
    End Function
 
@@ -344,7 +344,7 @@ Friend Class DrawWriter
       Line(x1 - u, yDim - u, x1 + u, yDim + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Line(x2 - u, yDim - u, x2 + u, yDim + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Dim s As String = (x2 - x1).ToString("0")
-      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, (x1 + x2) / 2 - Width(s, 2.5) / 2, yDim + u, 0, 2.5, 1, s, g, dp, 0)
+      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, (x1 + x2) / 2 - Width(s, 2.5) / 2, yDim + u, 0, 2.5, 2.5, s, g, dp, 0)
    End Sub
 
    ''' <summary>A vertical dimension of y1..y2 measured from the line x = xFrom, drawn at x = xDim.</summary>
@@ -357,7 +357,7 @@ Friend Class DrawWriter
       Line(xDim - u, y1 - u, xDim + u, y1 + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Line(xDim - u, y2 - u, xDim + u, y2 + u, FileInc.LY_HSUNP, g:=g, dp:=dp)
       Dim s As String = (y2 - y1).ToString("0")
-      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, xDim - u, (y1 + y2) / 2 - Width(s, 2.5) / 2, Math.PI / 2, 2.5, 1, s, g, dp, 0)
+      F.PrmDrwTblSet(m_obj, 2, FileInc.LY_HSUNP, 0, 0, 0, 0, 0, xDim - u, (y1 + y2) / 2 - Width(s, 2.5) / 2, Math.PI / 2, 2.5, 2.5, s, g, dp, 0)
    End Sub
 
    ''' <summary>Element counts per object, then the extents.</summary>
