@@ -67,7 +67,6 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
         Dim Start1, End1, Start2, End2 As Short
         Dim ButtonY As Short
         Dim st As String
-        Dim st1 As String
         Dim ClipData As ClipBoard
         Dim Value As String = ""
         Dim File As String
@@ -181,7 +180,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                         End If
                         For j = 1 To LSCols
                             ' An empty copied cell stays empty: "" is no number for the length columns.
-                            Hyo.SetValue(i, j - 1, IIf(ClipData2.HenkaClip(cnt2).Lines(j) = "", Nothing, ClipData2.HenkaClip(cnt2).Lines(j)))
+                            Value = ClipData2.HenkaClip(cnt2).Lines(j)
+                            Hyo.SetValue(i, j - 1, IIf(Value = "", Nothing, Value))
                         Next j
                         cnt2 = cnt2 + 1
                     Next i
