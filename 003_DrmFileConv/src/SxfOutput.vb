@@ -419,6 +419,18 @@ Partial Public Class SxfOutput
     End Sub
 
     ''' <summary>
+    ''' ラジアン角度の補正
+    ''' </summary>
+    ''' <param name="angle"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Private Shared Function CorrectAngle(ByVal angle As Double) As Double
+        ' Turns degrees into radians: -90 becomes 270 and then 4.712, and 450 becomes 90 and then
+        ' 1.571. Inputs below -360 stay negative.
+        Return ((angle + If(angle < 0, 360, 0)) Mod 360.0) * Math.PI / 180.0
+    End Function
+
+    ''' <summary>
     ''' ディグレス角度の補正
     ''' </summary>
     ''' <param name="angle"></param>
