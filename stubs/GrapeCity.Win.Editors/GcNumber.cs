@@ -15,11 +15,7 @@ namespace GrapeCity.Win.Editors
         private bool initializing;
         private ContentAlignment contentAlignment = ContentAlignment.MiddleLeft;
 
-        public GcNumber()
-        {
-        }
-
-        public GcNumber(IContainer container) : this()
+        public GcNumber(IContainer container)
         {
             container?.Add(this);
         }

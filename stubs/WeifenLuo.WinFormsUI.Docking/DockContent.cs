@@ -31,10 +31,6 @@ namespace WeifenLuo.WinFormsUI.Docking
         internal DockPanel Panel;
         internal DockState State = DockState.Unknown;
 
-        public DockContent()
-        {
-        }
-
         public bool AllowEndUserDocking { get; set; } = true;
         public double AutoHidePortion { get; set; } = 0.25;
         public bool CloseButton { get; set; } = true;
