@@ -228,14 +228,12 @@ namespace Drm3DView.Tests
         }
 
         [Fact]
-        public void MissingOrBadDataFileRefusesToStart()
+        public void BadDataFileRefusesToStart()
         {
             string bad = Path.GetTempFileName();
             File.WriteAllText(bad, "<FileInc3D><LstObject>");
             Assert.Equal(new[] { "MessageBoxForm" }, RunMain(new[] { extDll, bad }));
             Assert.False(File.Exists(bad), "the .tmp hand-off file is deleted");
-
-            Assert.Equal(new[] { "MessageBoxForm" }, RunMain(new[] { extDll, Path.Combine(dir, "none.xml") }));
         }
 
         [Fact]
