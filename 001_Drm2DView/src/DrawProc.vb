@@ -82,8 +82,8 @@ Public Class DrawProc
       Public Scl As Double
       Public Hair As Single      '細線の幅
       Public MinText As Double   'これより小さい文字は描かない
-      Public FontUnit As GraphicsUnit
-      Public FontScale As Double  '単位数→フォントサイズ
+      Public FontUnit As GraphicsUnit = GraphicsUnit.Pixel
+      Public FontScale As Double = 1  '単位数→フォントサイズ
 
       Public Function X(ByVal wx As Double) As Single
          Return CSng(X0 + wx / Scl * K)
@@ -132,8 +132,6 @@ Public Class DrawProc
       m_nView.Scl = Scl()
       m_nView.Hair = 1
       m_nView.MinText = 2
-      m_nView.FontUnit = GraphicsUnit.Pixel
-      m_nView.FontScale = 1
    End Sub
 
 #Region "イメージ"
@@ -164,8 +162,6 @@ Public Class DrawProc
          Using g As Graphics = Graphics.FromImage(bmp)
             g.Clear(Color.White)
             Dim xf As Xform = FitPaper(New RectangleF(0, 0, m_szThumb.Width, m_szThumb.Height), 1, 2)
-            xf.FontUnit = GraphicsUnit.Pixel
-            xf.FontScale = 1
             Using pen As New Pen(Color.Silver)
                g.DrawRectangle(pen, PaperRect(xf))
             End Using
@@ -652,7 +648,7 @@ Public Class DrawProc
          If r.DataElm <> 11 Then Continue For
          Dim sel As SelectMoveInfo = ToSelect(r)
          If sel.xs = sel.xe And sel.ys = sel.ye Then Continue For
-         If SegmentDistance(pt, sel) <= PSPX Then Return sel
+         If PointLineDistance(pt.X, pt.Y, sel.xs, sel.ys, sel.xe, sel.ye) <= PSPX Then Return sel
       Next
       Return Nothing
    End Function
@@ -666,14 +662,6 @@ Public Class DrawProc
       sel.ye = CInt(m_nView.Y(ly.GentenY + r.Prm4))
       sel.PtrPrmDrwTbl = r
       Return sel
-   End Function
-
-   Private Shared Function SegmentDistance(ByVal pt As Point, ByVal s As SelectMoveInfo) As Double
-      Dim dx As Double = s.xe - s.xs
-      Dim dy As Double = s.ye - s.ys
-      Dim t As Double = ((pt.X - s.xs) * dx + (pt.Y - s.ys) * dy) / (dx * dx + dy * dy)
-      t = Max(0, Min(1, t))
-      Return Sqrt((s.xs + t * dx - pt.X) ^ 2 + (s.ys + t * dy - pt.Y) ^ 2)
    End Function
 #End Region
 
