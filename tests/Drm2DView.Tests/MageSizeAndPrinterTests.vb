@@ -1,14 +1,8 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' 曲げ加工寸法 (MageSizeForm over g_nInputMageSize) and the printer INI that the input-data print
 ''' reads through KERNEL32's GetPrivateProfileString (the native stand-in under Mono).
 ''' </summary>
 Public Class MageSizeAndPrinterTests
-
-   Private Shared Function Held(name As String) As Object
-      Return GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule").GetField(name).GetValue(Nothing)
-   End Function
 
    ' Runs the menu item's handler; the dialog it shows modally is worked by act once it is up.
    Private Shared Sub WithDialog(w As MainWindow, act As Action(Of MageSizeForm))
@@ -25,13 +19,9 @@ Public Class MageSizeAndPrinterTests
       t.Dispose()
    End Sub
 
-   Private Shared Function Part(Of T As Control)(f As Form, name As String) As T
-      Return CType(f.Controls.Find(name, True)(0), T)
-   End Function
-
    ' Types a value into the R cell of the bar row of diameter D, as a user edit ends.
    Private Shared Sub SetBarR(f As MageSizeForm, D As Integer, value As String)
-      Dim grid = Part(Of DataGridView)(f, "dgTekkin")
+      Dim grid As DataGridView = MainWindow.Part(f, "dgTekkin")
       Dim row = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "D" & D)
       row.Cells(1).Value = value
    End Sub
@@ -40,12 +30,12 @@ Public Class MageSizeAndPrinterTests
    Public Sub ChosenBendSetIsSavedAndDrawsTheRebarBends()
       MainWindow.Run(
          Sub(w)
-            Dim ms = CType(Held("g_nInputMageSize"), MageSizeInfo)
+            Dim ms As MageSizeInfo = MainWindow.Global("g_nInputMageSize")
             WithDialog(w,
                Sub(f)
-                  Part(Of ComboBox)(f, "cbType").SelectedIndex = MageSizeInfo.E_TYPE.User1
+                  MainWindow.Part(f, "cbType").SelectedIndex = MageSizeInfo.E_TYPE.User1
                   SetBarR(f, 16, "400")
-                  Part(Of Button)(f, "btOK").PerformClick()
+                  MainWindow.Part(f, "btOK").PerformClick()
                End Sub)
 
             ' Saved: a fresh load of the file (as the next start does) has the set and the value.
@@ -56,9 +46,9 @@ Public Class MageSizeAndPrinterTests
             Assert.Same(ms.GetMageSize(MageSizeInfo.E_TYPE.User1), ms.GetSelectMageSize())
 
             ' Used: with bends drawn from D16 up, the sample's D16 hoops bend on R + D/2.
-            CType(Held("g_nInputBaseData"), InputBaseData).iMageKei = 16
+            MainWindow.Global("g_nInputBaseData").iMageKei = 16
             Assert.True(w.ToolBar.HaikinDrw())
-            Dim f2 = CType(Held("g_nHaikinFileInc"), FileInc)
+            Dim f2 = MainWindow.Drawing("g_nHaikinFileInc")
             Dim arcs = f2.PrmDrwTbl.Where(Function(r) r.DataElm = 13 AndAlso r.Layer = FileInc.LY_SBARV).ToList()
             Assert.NotEmpty(arcs)
             Assert.All(arcs, Sub(r) Assert.Equal(408.0, r.Prm3, 3))
@@ -69,12 +59,12 @@ Public Class MageSizeAndPrinterTests
    Public Sub CancelUndoesTheEditsAndTheChoice()
       MainWindow.Run(
          Sub(w)
-            Dim ms = CType(Held("g_nInputMageSize"), MageSizeInfo)
+            Dim ms As MageSizeInfo = MainWindow.Global("g_nInputMageSize")
             WithDialog(w,
                Sub(f)
-                  Part(Of ComboBox)(f, "cbType").SelectedIndex = MageSizeInfo.E_TYPE.Ramen
+                  MainWindow.Part(f, "cbType").SelectedIndex = MageSizeInfo.E_TYPE.Ramen
                   SetBarR(f, 13, "1")
-                  Part(Of Button)(f, "btCancel").PerformClick()
+                  MainWindow.Part(f, "btCancel").PerformClick()
                End Sub)
             Assert.Equal(0, ms.m_iSelectIdx)
             Assert.Equal(140.0F, CType(ms.GetMageSize(MageSizeInfo.E_TYPE.Ramen).nTekkin(13), InputMageSizeData.MageSize).R)
@@ -83,7 +73,7 @@ Public Class MageSizeAndPrinterTests
 
    ' GetPrinterSetupPath as the input-data print calls it (GlobalModule.GetPrivateProfileString).
    Private Shared Function PrinterSetupPath(ByRef path As String) As Integer
-      Dim m = GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule").GetMethod("GetPrinterSetupPath")
+      Dim m = MainWindow.GlobalModule.GetMethod("GetPrinterSetupPath")
       Dim args() As Object = {""}
       Dim n = CInt(m.Invoke(Nothing, args))
       path = CStr(args(0))

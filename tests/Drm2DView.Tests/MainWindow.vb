@@ -65,14 +65,17 @@ Friend Class MainWindow
       End Get
    End Property
 
+   ' The program's GlobalModule (a Friend module).
+   Public Shared ReadOnly GlobalModule As Type = GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule")
+
    ' The drawings the program holds (GlobalModule.g_nKouzouFileInc / g_nHaikinFileInc).
    Public Shared Function Drawing(name As String) As FileInc
-      Return CType(GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule").GetField(name).GetValue(Nothing), FileInc)
+      Return CType([Global](name), FileInc)
    End Function
 
    ' A global of the program (GlobalModule), e.g. g_nInputBaseData.
    Public Shared Function [Global](name As String) As Object
-      Return GetType(MDIMain).Assembly.GetType("Drm2DView.GlobalModule").GetField(name).GetValue(Nothing)
+      Return GlobalModule.GetField(name).GetValue(Nothing)
    End Function
 
    ' A control of a form (designer fields are Friend WithEvents properties).
