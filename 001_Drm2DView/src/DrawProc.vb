@@ -790,13 +790,9 @@ Public Class DrawProc
       Return Sqrt((x1 + t * dx - px) ^ 2 + (y1 + t * dy - py) ^ 2)
    End Function
 
-   ' 有効範囲の再計算。失敗したら前の範囲のまま
+   ' 有効範囲の再計算
    Public Sub YuukouSet()
-      Try
-         m_nFileInc.YuukouSet()
-      Catch ex As Exception
-         Trace.WriteLine(ex.Message)
-      End Try
+      m_nFileInc.YuukouSet()
    End Sub
 #End Region
 
