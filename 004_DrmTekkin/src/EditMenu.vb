@@ -4,12 +4,12 @@
 ''' </summary>
 Public Class EditMenu
 
-   Public retSelect As Short = -1
+    Public retSelect As Short = -1
 
-   Private Sub MenuButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-      Handles DeleteButton.Click, InsertButton.Click, ClearButton.Click, CopyButton.Click, PasteButton.Click
-      retSelect = CShort(CType(sender, Button).Tag)
-      Me.Close()
-   End Sub
+    Private Sub MenuButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles DeleteButton.Click, InsertButton.Click, ClearButton.Click, CopyButton.Click, PasteButton.Click
+        retSelect = CShort(CType(sender, Button).Tag)
+        Me.Close()
+    End Sub
 
 End Class
