@@ -28,6 +28,15 @@ Public Class LayoutJobTests
    End Sub
 
    <Fact>
+   Public Sub TheApplicationShowsTheSplashScreenAtStart()
+      Dim app = Activator.CreateInstance(GetType(MDIMain).Assembly.GetType("Drm2DView.My.MyApplication"), True)
+      MainWindow.CallOn(app, "OnCreateSplashScreen")
+      Dim splash = CType(app.GetType().GetProperty("SplashScreen").GetValue(app), Form)
+      Assert.IsType(Of Splash)(splash)
+      splash.Dispose()
+   End Sub
+
+   <Fact>
    Public Sub KouzouDrwPutsTheStructureDrawingOnThePage()
       MainWindow.Run(
          Sub(w)
