@@ -198,8 +198,9 @@ namespace Drm3DView
 			InitializeView(width, height);	// カメラのビューなどの初期化
 
 			// Texture is created before walls are built so each wall can take the current
-			// m_textureId; if the image fails to load the id stays 0.
-			CreateTexture();	// テクスチャを作成
+			// m_textureId; if the image fails to load the id stays 0. ChangeTexture also sets the
+			// texture matrix for the saved textureMapSize.
+			ChangeTexture(false);	// テクスチャを作成
 
 			// Z bounds run the other way round from X and Y: the "min" corner keeps the largest Z
 			// (nearest) and the "max" corner the smallest Z (farthest), so they start at

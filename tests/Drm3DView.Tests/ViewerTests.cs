@@ -209,22 +209,26 @@ namespace Drm3DView.Tests
                 scene.ChangeWallDispMode(PolygonDrawMode.Wireframe);
                 scene.ChangeAxisVisible(false);
                 scene.SceneInfo.mouseWheelMode = MouseWheelMode.MoveZ;
+                scene.SceneInfo.textureMapSize = 2;   // テクスチャ設定 配置サイズ
                 scene.AddPointOfView();
             });
             Assert.True(File.Exists("Drm3DViewInfo.config"));
 
             GlSceneInfo info = null;
             GlObject wall = null;
+            float[] texMatrix = new float[16];
             RunMain(new[] { extDll, WriteTempFileInc3D() }, scene =>
             {
                 info = scene.SceneInfo;
                 wall = Field<List<GlObject>>(scene, "m_lstObject")[0];
+                OpenTK.Graphics.OpenGL.GL.GetFloat(OpenTK.Graphics.OpenGL.GetPName.TextureMatrix, texMatrix);
             });
             Assert.Equal(PolygonDrawMode.Wireframe, info.wallDispMode);
             Assert.Equal(PolygonDrawMode.Wireframe, wall.DrawMode);
             Assert.False(info.bAxisVisible);
             Assert.Equal(MouseWheelMode.MoveZ, info.mouseWheelMode);
             Assert.Single(info.lstPointOfView);
+            Assert.Equal(0.5f, texMatrix[0]);   // the texture repeats every 2 units from the start
         }
 
         [Fact]
