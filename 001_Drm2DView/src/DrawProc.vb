@@ -640,6 +640,13 @@ Public Class DrawProc
         Return GroupIndexAt(MODE_TYPE.DIMENSION_EDIT, layout, pt)
     End Function
 
+    ' 寸法線グループ group（IsDimensionInclude の番号）の寸法値の文字要素。無ければ Nothing
+    Public Function GetDimensionText(ByVal group As Integer) As FileInc.T_PrmDrwTbl3
+        Dim groups As List(Of GroupInfo) = BuildGroups(MODE_TYPE.DIMENSION_EDIT)
+        If group < 0 Or group >= groups.Count Then Return Nothing
+        Return groups(group).Rows.Find(Function(r) r.DataElm = 2)
+    End Function
+
     ' 選択中グループの線のうち点の近く(PSPX)にあるもの。無ければ Nothing
     Public Function IsRectInclude(ByVal pt As Point) As SelectMoveInfo
         Dim groups As List(Of GroupInfo) = BuildGroups(m_nCurMode)

@@ -1173,6 +1173,34 @@ Public Class LayoutForm
     End Sub
 
     '----------------------------------------------------------------------------
+    '　機能：ダブルクリック処理（寸法線属性変更モード）：寸法値の文字列入力
+    '　引数：
+    '　戻値：なし
+    '　備考：
+    '----------------------------------------------------------------------------
+    Private Sub Background_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Background.MouseDoubleClick
+        If m_nDrawProc Is Nothing Or m_nModeType <> DrawProc.MODE_TYPE.DIMENSION_EDIT Or e.Button <> MouseButtons.Left Then
+            Exit Sub
+        End If
+        Dim nText As FileInc.T_PrmDrwTbl3 = m_nDrawProc.GetDimensionText(m_nDrawProc.IsDimensionInclude(m_nDrawProc.IsLayoutInclude(e.Location), e.Location))
+        ' The double-click's second press may have taken a line for a drag; it must not commit.
+        m_nSelectMove = Nothing
+        If nText Is Nothing Then
+            Exit Sub
+        End If
+        Using dlg As New DimensionEdit()
+            dlg.m_szOriginal = nText.MojiRETU
+            dlg.txValue.Text = nText.MojiRETU
+            If dlg.ShowDialog(Me) = DialogResult.OK Then
+                nText.MojiRETU = dlg.txValue.Text
+                m_nDrawProc.YuukouSet()
+                SavePoint()
+            End If
+        End Using
+        ReDraw(False)
+    End Sub
+
+    '----------------------------------------------------------------------------
     '　機能：キー操作解除
     '　引数：
     '　戻値：なし

@@ -121,6 +121,42 @@ Public Class EditJobTests
    End Sub
 
    <Fact>
+   Public Sub DoubleClickOnADimensionEditsItsTextAndUndoTakesItBack()
+      MainWindow.Run(
+         Sub(w)
+            Assert.True(w.ToolBar.KouzouDrw())
+            Dim form = w.Main.GetLayoutForm()
+            Dim f = MainWindow.Drawing("g_nKouzouFileInc")
+            Dim i = f.PrmDrwTbl.FindIndex(Function(r) r.DataElm = 2 AndAlso r.DrawParam = FileInc.DRAW_PARAM.SUNPO AndAlso r.MojiRETU = "2000")
+            Dim text = f.PrmDrwTbl(i), h = text.Prm4 * f.RecVol.Scl
+            Dim p = MainWindow.CanvasPoint(form.GetDrawProc(), f, text.ObjName, text.Prm1 + h, text.Prm2 + h / 2)
+
+            ' The dialog is modal: a timer reads it, types the new value and presses OK.
+            Dim shown As String = Nothing
+            Dim t As New Windows.Forms.Timer With {.Interval = 50}
+            AddHandler t.Tick,
+               Sub()
+                  Dim dlg = Application.OpenForms.OfType(Of DimensionEdit)().FirstOrDefault()
+                  If dlg Is Nothing Then Return
+                  t.Stop()
+                  shown = MainWindow.Part(dlg, "txValue").Text
+                  MainWindow.Part(dlg, "txValue").Text = "2050"
+                  Click(dlg, "btOK_Click")
+               End Sub
+            t.Start()
+            form.m_nModeType = DrawProc.MODE_TYPE.DIMENSION_EDIT
+            MainWindow.CallOn(form, "Background_MouseDoubleClick", form, New MouseEventArgs(MouseButtons.Left, 2, p.X, p.Y, 0))
+
+            Assert.Equal("2000", shown)
+            Assert.Equal("2050", text.MojiRETU)
+            w.Main.Undo()
+            Assert.Equal("2000", MainWindow.Drawing("g_nKouzouFileInc").PrmDrwTbl(i).MojiRETU)
+            w.Main.Redo()
+            Assert.Equal("2050", MainWindow.Drawing("g_nKouzouFileInc").PrmDrwTbl(i).MojiRETU)
+         End Sub)
+   End Sub
+
+   <Fact>
    Public Sub KeyMoveShiftsTheObjectByTheStepFields()
       MainWindow.Run(
          Sub(w)
