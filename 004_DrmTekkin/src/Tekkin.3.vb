@@ -409,7 +409,7 @@ Partial Public Class Tekkin
             If WkTekTbl(k - 1).TekkinBango > 0 Then
                 TekkinHyoVol = TekkinHyoVol + 1
 
-                If (TekkinHyoVol < Rv.TekkinTblVol) And (SvFlg = 6) Then
+                If (TekkinHyoVol <= Rv.TekkinTblVol) And (SvFlg = 6) Then
                     For l = 0 To Rv.TekkinTblVol - 1
                         If WkTekTbl(k - 1).TekkinBango = g(k - 1).TekkinBango Then
                             If Trim(WkTekTbl(k - 1).TekkinKigou) <> Trim(g(k - 1).TekkinKigou) Then

@@ -107,8 +107,16 @@ Public Class TekkinTests
    Public Sub OK_WritesTheTableObjectBack()
       Dim path As String = System.IO.Path.GetTempFileName()
       Dim frm As Tekkin = Open(True, path)
+      ' The count label of H1, the last bar, in the rebar drawing (object 2).
+      m_FileInc.PrmDrwTblSet(2, 2, 13, 45, 2, 1, 0, 0, 0, 0, 0, 0, 0, "36", 0, 0, 0)
       Try
-         Answer(DialogResult.No)
+         Dim grid As DataGridView = Member(frm, "TekkinGrid")
+         grid.CurrentCell = grid(4, 1)
+         grid.BeginEdit(True)
+         grid.EditingControl.Text = "40"
+         grid.EndEdit()
+         ' Yes: the drawing follows the table.
+         Answer(DialogResult.Yes)
          Click(frm, "OKButton_Click")
          Assert.Equal(0, Environment.ExitCode)
 
@@ -119,7 +127,7 @@ Public Class TekkinTests
          Dim texts = table.Where(Function(p) p.DataElm = 2).Select(Function(p) Trim(p.MojiRETU)).ToList()
          Assert.Contains("鉄筋質量表", texts)
          Assert.Contains("9350", texts)
-         Assert.Contains("173.736", texts)
+         Assert.Equal("40", saved.PrmDrwTbl.Single(Function(p) p.ObjName = 2).MojiRETU)
       Finally
          frm.Dispose()
          File.Delete(path)
