@@ -28,6 +28,7 @@ namespace GrapeCity.Win.Editors
         };
         private bool showCheckBox;
         private bool initializing;
+        private bool picking;
         private int selectedIndex = -1;
         private SelectionMode selectionMode = SelectionMode.One;
         private static readonly Image NoImage = new Bitmap(1, 1);
@@ -48,10 +49,14 @@ namespace GrapeCity.Win.Editors
                     Items[grid.CurrentRow.Index].Checked = !Items[grid.CurrentRow.Index].Checked;
             };
             // Only the user selects a row: the grid's own pick of the first row when it is
-            // filled or shown is undone, so the list starts with no selection.
+            // filled or shown is undone, so the list starts with no selection. A click selects
+            // its row even when the focus stays elsewhere (Mono leaves it on the editor of a
+            // grid clicked before).
+            grid.CellMouseDown += (s, e) => picking = e.Button == MouseButtons.Left && e.RowIndex >= 0;
+            grid.MouseUp += (s, e) => picking = false;
             grid.SelectionChanged += (s, e) =>
             {
-                if (!grid.Focused && grid.SelectedRows.Count > 0)
+                if (!grid.Focused && !picking && grid.SelectedRows.Count > 0)
                     grid.ClearSelection();
                 int index = grid.SelectedRows.Count == 0 || selectionMode == SelectionMode.None ? -1 : grid.SelectedRows[0].Index;
                 if (index != selectedIndex && !initializing)

@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The rebar table editor: start-up, a grid edit, and OK's write-back. Needs a display (xvfb-run)
-''' and, for the start-up test, xdotool to answer the message box of the started program.
+''' and xdotool, for the start-up test to answer the message box of the started program and for clicks.
 ''' </summary>
 <Collection("Tekkin")>
 Public Class TekkinTests
@@ -442,31 +442,45 @@ Public Class TekkinTests
       End Try
    End Sub
 
+   ' A left click (or two) as the user's, through xdotool on the test's display, at a point of a control.
+   Private Shared Sub MouseClick(c As Control, at As System.Drawing.Point, Optional clicks As Integer = 1)
+      Dim p As System.Drawing.Point = c.PointToScreen(at)
+      Process.Start(New ProcessStartInfo("xdotool", String.Format("mousemove {0} {1} click --repeat {2} --delay 80 1", p.X, p.Y, clicks)) With {.UseShellExecute = False}).WaitForExit()
+      For i As Integer = 1 To 20
+         Application.DoEvents()
+         Threading.Thread.Sleep(25)
+      Next
+   End Sub
+
    <Fact>
    Public Sub Decide_StoresTheShapeForTheBar()
       Dim path As String = System.IO.Path.GetTempFileName()
       Dim frm As Tekkin = Open(True, path)
       Try
-         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
-         sheet.SetActiveCell(1, 1)
-         ' Shape 2 of tekiyo.xml (L: 10, turn 90, 4), shipped beside the program, as a double-click
-         ' on the list draws it.
+         ' Shape 2 of tekiyo.xml (L: 10, turn 90, 4), shipped beside the program.
          UtlPath = System.IO.Path.GetDirectoryName(GetType(Tekkin).Assembly.Location)
-         GetType(Tekkin).GetMethod("ReadTekFigure", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {2})
+         ' The second bar's row is clicked (its cell editor opens), then shape 2 of the list is
+         ' double-clicked, which draws it.
+         Dim grid As DataGridView = Member(frm, "TekkinGrid")
+         MouseClick(grid, grid.GetCellDisplayRectangle(1, 1, False).Location + New System.Drawing.Size(10, 5))
+         Dim list As DataGridView = CType(Member(frm, "FigList"), Control).Controls(0)
+         MouseClick(list, list.GetCellDisplayRectangle(0, 1, False).Location + New System.Drawing.Size(10, 5), 2)
          Answer(DialogResult.Yes)
          Click(frm, "DecideButton_Click")
+         Answer(DialogResult.No)
+         Click(frm, "OKButton_Click")
 
-         DPN = 0
-         frm.ReadTekFigData(2)
-         Assert.Equal(2, DPN)
-         Assert.Equal({1, 1}, {CInt(DPT(1).FDT), CInt(DPT(2).FDT)})
-         ' The two legs meet, and the second is 0.4 of the first, at a right angle.
-         Assert.Equal(DPT(1).FP1, DPT(2).FX1, 6)
-         Assert.Equal(DPT(1).FP2, DPT(2).FY1, 6)
-         Dim l1 As Double = Math.Sqrt((DPT(1).FP1 - DPT(1).FX1) ^ 2 + (DPT(1).FP2 - DPT(1).FY1) ^ 2)
-         Dim l2 As Double = Math.Sqrt((DPT(2).FP1 - DPT(2).FX1) ^ 2 + (DPT(2).FP2 - DPT(2).FY1) ^ 2)
+         Dim saved As New FileInc
+         Assert.True(FileInc.FileLoad(path, saved))
+         Dim t = saved.TekiyouTbl.Where(Function(e) e.TekiyouCODE = 2).ToList()
+         Assert.Equal({1, 1}, t.Select(Function(e) CInt(e.FDT)))
+         ' The two legs meet, and the second is 0.4 of the first (0.8 before), at a right angle.
+         Assert.Equal(t(0).FP1, t(1).FX1, 6)
+         Assert.Equal(t(0).FP2, t(1).FY1, 6)
+         Dim l1 As Double = Math.Sqrt((t(0).FP1 - t(0).FX1) ^ 2 + (t(0).FP2 - t(0).FY1) ^ 2)
+         Dim l2 As Double = Math.Sqrt((t(1).FP1 - t(1).FX1) ^ 2 + (t(1).FP2 - t(1).FY1) ^ 2)
          Assert.Equal(0.4, l2 / l1, 6)
-         Assert.Equal(0.0, (DPT(1).FP1 - DPT(1).FX1) * (DPT(2).FP1 - DPT(2).FX1) + (DPT(1).FP2 - DPT(1).FY1) * (DPT(2).FP2 - DPT(2).FY1), 6)
+         Assert.Equal(0.0, (t(0).FP1 - t(0).FX1) * (t(1).FP1 - t(1).FX1) + (t(0).FP2 - t(0).FY1) * (t(1).FP2 - t(1).FY1), 6)
       Finally
          frm.Dispose()
          File.Delete(path)
