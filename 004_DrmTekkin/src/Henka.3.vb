@@ -79,6 +79,15 @@ Partial Public Class Henka
         Dim color As System.Drawing.Color = FigPicture.BackColor
         Call DrawHenkaHyo(vec, 2, FigPicture.CreateGraphics(), color)
         Call ReplaceHenkaHyo(WkTekTbl(TekBango).TekkinBango)
+        ' With bars in the table, the bar's row takes their average length, its masses computed as
+        ' the main table computes them; HenkaButton_Click shows them once this closes.
+        If l > 0 Then
+            With WkTekTbl(TekBango)
+                .TekkinTyou = k
+                .HonJuryo = Round(.TekkinTyou * .TaniJuryo / 1000.0, LKeta(2), LKeta(1))
+                .Juryo = Round(.TekkinHonsu * .HonJuryo, LKeta(4), LKeta(3))
+            End With
+        End If
         ' Saved, as CreateHenkaData saves, so that its next reload keeps this table.
         DrmInterface.FileInc.FileSave(m_XmlFile, m_FileInc)
         Me.Close()
@@ -360,8 +369,8 @@ Partial Public Class Henka
     End Sub
 
     ''' <summary>
-    ''' Writes HENKADAT.WOK and the project table from the grid. HenMax and HenMin return the
-    ''' longest and shortest bar length.
+    ''' Writes HENKADAT.WOK and the project table from the grid. HenVol and HenLeng return the
+    ''' bar count and the average length, HenMax and HenMin the longest and shortest bar length.
     ''' </summary>
     Public Sub CreateHenkaData(ByRef HenVol As Short, ByRef HenLeng As Integer, ByRef HenMax As Integer, ByRef HenMin As Integer)
         Dim Kei(4) As Short
@@ -538,6 +547,8 @@ Partial Public Class Henka
             ' 11200 / 10 = 1120; 1234.5 + 0.50001 gives 1235.
             Aveleng = Fix(sumleng / sumKei + 0.50001) 'V1.1
             WriteLine(fileNo, "平均長", Aveleng, sumKei)
+            HenVol = sumKei
+            If sumKei > 0 Then HenLeng = Aveleng
 
             DrmInterface.FileInc.FileSave(m_XmlFile, m_FileInc)
         Finally

@@ -170,8 +170,7 @@ Partial Public Class Henka
                         PreView.DrawLine(Pen1, PrevPosX(PV, FP3.X), PrevPosY(PV, FP3.Y), PrevPosX(PV, Wp.X), PrevPosY(PV, Wp.Y))
 
                         Pen1.Width = 1.0
-                        ' The preview shows ListTitle(2), while the parameter file gets
-                        ' ListTitle(1).
+                        ' The preview and the parameter file both take ListTitle(2).
                         If MT = 1 And RTrim(ListTitle(2)) <> "" Then
                             Wp.X = BufPos.X : Wp.Y = BufPos.Y + 1.0 * hdblk
                             Tekkin.DrawFont(PV, Wp, FT1, 0.0, color2, ListTitle(2), SCF, PreView)
@@ -182,10 +181,10 @@ Partial Public Class Henka
                         HSetPrmLine(w_FNo3, W_FNoSet, 13, 3, 0, 0, LSCol(2, 4), 0, FP1.X, FP1.Y, FP2.X, FP2.Y)
                         HSetPrmLine(w_FNo3, W_FNoSet, 13, 3, 0, 0, LSCol(2, 4), 0, FP2.X, FP2.Y, FP3.X, FP3.Y)
                         HSetPrmLine(w_FNo3, W_FNoSet, 13, 3, 0, 0, LSCol(2, 4), 0, FP3.X, FP3.Y, Wp.X, Wp.Y)
-                        If MT = 1 And RTrim(ListTitle(1)) <> "" Then
+                        If MT = 1 And RTrim(ListTitle(2)) <> "" Then
                             Wp.X = BufPos.X : Wp.Y = BufPos.Y + 1.0 * hdblk
                             HSetPrmText(w_FNo3, W_FNoSet, 13, 3, 0, 0, _
-                                 LSCol(2, 7), Wp.X, Wp.Y, FST1, FST1, 0.0, ListTitle(1))
+                                 LSCol(2, 7), Wp.X, Wp.Y, FST1, FST1, 0.0, ListTitle(2))
                         End If
                 End Select
 

@@ -59,6 +59,16 @@ Partial Public Class Henka
 
         '図面表示パラメータ作成
         Call CreateHenkaData(ObjName, DataPrm1, DataPrm2, DataPrm3)
+        ' A bar's first table becomes an object of its own, as 001 draws and moves only objects
+        ' with management and layout rows: on the rebar table's page (or the first object's, if
+        ' there is none), half a sheet right of it.
+        If PrevObjName > KiName Then
+            Dim Hyo As Integer = Math.Max(0, m_FileInc.KanriTbl.FindIndex(Function(k) k.HenkTekinNo = -1))
+            With m_FileInc
+                .KanriTblSet(ListTitle(2), 0, .KanriTbl(Hyo).PageNo, TekNum, True)
+                .LyJOUHOUTblSet(PrevObjName, .LyJOUHOUTbl(Hyo).GentenX + .RecVol.PaperB / 2 * .RecVol.Scl, .LyJOUHOUTbl(Hyo).GentenY, 0, 0, 0, 0, True)
+            End With
+        End If
         GFig = FigPicture.CreateGraphics
 
         Color = FigPicture.BackColor

@@ -15,6 +15,7 @@ Public Class TekkinTests
          f.TekkinTblSet(2, "H", 1, 13, 4850, 36, 0.995, 4.826, 173.736, 2, 1, 0)
       End If
       f.KanriTblSet("鉄筋表", 0, 2, -1, True)
+      f.LyJOUHOUTblSet(1, 800, 5000, 0, 0, 0, 0, True)
       f.PrmDrwTblSet(1, 11, 13, 3, 0, 0, 0, 0, 0, 0, 1000, 0, 0, "", 0, 0, 0)
       f.PrmDrwTblSet(1, 11, 13, 3, 0, 0, 0, 0, 0, 0, 0, -500, 0, "", 0, 0, 0)
       f.TekiyouTblSet(1, 1, 0, 0, 9350, 0, 0)
@@ -348,6 +349,11 @@ Public Class TekkinTests
       Application.DoEvents()
       ' The dialog's first use of the main form's default instance reads the host's arguments.
       m_XmlFile = path
+      Fill(h, rows)
+      Return h
+   End Function
+
+   Private Shared Sub Fill(h As Henka, ParamArray rows()() As Object)
       Dim sheet As FarPoint.Win.Spread.SheetView = Member(h, "HenkaGridSheet")
       sheet.AddRows(0, rows.Length)
       For r As Integer = 0 To rows.Length - 1
@@ -356,8 +362,7 @@ Public Class TekkinTests
          Next
          sheet.SetValue(r, 9, rows(r)(3) + rows(r)(4))
       Next
-      Return h
-   End Function
+   End Sub
 
    <Fact>
    Public Sub HenkaOK_WritesTheBarsRowsBackAndKeepsOtherBars()
@@ -382,6 +387,45 @@ Public Class TekkinTests
          Assert.All(bar, Sub(r) Assert.Equal(16, r.TekkinKei))
       Finally
          h.Dispose()
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   ' 変化筋表 as the main table opens it for S1: two rows (L 1200 × 4, 900 × 6), OK and Yes.
+   <Fact>
+   Public Sub HenkaButton_OK_SetsTheAverageLengthAndDrawsTheTable()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Try
+         Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
+         sheet.SetActiveCell(0, 1)
+         Dim t As New Timer With {.Interval = 200}
+         AddHandler t.Tick, Sub()
+                               Dim h As Henka = Application.OpenForms.OfType(Of Henka)().FirstOrDefault()
+                               If h Is Nothing Then Return
+                               t.Stop()
+                               m_XmlFile = path
+                               Fill(h, {"S1-1", 19, 4, 1000, 200}, {"S1-2", 19, 6, 700, 200})
+                               Answer(DialogResult.Yes)
+                               Click(h, "OKButton_Click")
+                            End Sub
+         t.Start()
+         Click(frm, "HenkaButton_Click")
+
+         Assert.Equal(1020.0, CDbl(sheet.GetValue(0, 3)))
+         Assert.Equal(1.591, CDbl(sheet.GetValue(0, 6)), 3)
+         Assert.Equal(31.82, CDbl(sheet.GetValue(0, 7)), 2)
+         ' The table is an object of its own on the rebar table's page, titled as the form is.
+         Dim saved As New FileInc
+         Assert.True(FileInc.FileLoad(path, saved))
+         Assert.Equal(2, saved.KanriTbl.Count)
+         Assert.Equal(2, saved.LyJOUHOUTbl.Count)
+         Assert.Equal({1, 2}, {saved.KanriTbl(1).HenkTekinNo, saved.KanriTbl(1).PageNo})
+         Dim texts = saved.PrmDrwTbl.Where(Function(p) p.ObjName = 2 And p.DataElm = 2).Select(Function(p) Trim(p.MojiRETU)).ToList()
+         Assert.Contains("変化筋表", texts)
+         Assert.Contains("1020", texts)
+      Finally
          frm.Dispose()
          File.Delete(path)
       End Try
