@@ -193,6 +193,8 @@ Partial Public Class Henka
         m_FileInc.HenkaTbl = New_HenkaTbl1
         m_FileInc.RecVol.PrmDrwTblVol = PrmDrwParamRowCount
         m_FileInc.RecVol.HenkaTblVol = PassRow
+        ' The objects' extents, by which 001 picks the table up to move it.
+        m_FileInc.YuukouSet()
     End Sub
 
     Private Sub HenkaGrid_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HenkaGrid.MouseDown

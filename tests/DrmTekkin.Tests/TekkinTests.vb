@@ -422,6 +422,7 @@ Public Class TekkinTests
          Assert.Equal(2, saved.KanriTbl.Count)
          Assert.Equal(2, saved.LyJOUHOUTbl.Count)
          Assert.Equal({1, 2}, {saved.KanriTbl(1).HenkTekinNo, saved.KanriTbl(1).PageNo})
+         Assert.True(saved.LyJOUHOUTbl(1).YuukouMaxX > saved.LyJOUHOUTbl(1).YuukouMinX)
          Dim texts = saved.PrmDrwTbl.Where(Function(p) p.ObjName = 2 And p.DataElm = 2).Select(Function(p) Trim(p.MojiRETU)).ToList()
          Assert.Contains("変化筋表", texts)
          Assert.Contains("1020", texts)
