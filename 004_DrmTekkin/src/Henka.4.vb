@@ -234,7 +234,7 @@ Partial Public Class Henka
                     If SCF = 1 Or SCF = 3 Then
                         Tekkin.DrawFont(PV, FP1, FT21, 0.0, color2, ListD(2, MD1).HST1, SCF, PreView)
                     Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 3, 0, 0, _
-                             LSCol(2, 1), Wp.X, Wp.Y, FST2, FST2, 0.0, ListD(2, MD1).HST1)
+                             LSCol(2, 1), FP1.X, FP1.Y, FST2, FST2, 0.0, ListD(2, MD1).HST1)
                     End If
 
                     If ListD(2, MD1).HST2 <> "" Then
@@ -243,7 +243,7 @@ Partial Public Class Henka
                         If SCF = 1 Or SCF = 3 Then
                             Tekkin.DrawFont(PV, FP1, FT22, 0.0, color2, ListD(2, MD1).HST2, SCF, PreView)
                         Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 3, 0, 0, _
-                                 LSCol(2, 2), Wp.X, Wp.Y, FST3, FST3, 0.0, ListD(2, MD1).HST2)
+                                 LSCol(2, 2), FP1.X, FP1.Y, FST3, FST3, 0.0, ListD(2, MD1).HST2)
                         End If
                     End If
 
@@ -324,7 +324,7 @@ Partial Public Class Henka
 
                         If SCF = 1 Or SCF = 3 Then
                             Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, "平均", SCF, PreView)
-                        Else : HSetPrmText(w_FNo3, W_FNoSet, 14, 3, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, "平均")
+                        Else : HSetPrmText(w_FNo3, W_FNoSet, 14, 3, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, "平均")
                         End If
 
                         ' Finds the right edge of the first used column with HITM 3, where the
@@ -340,7 +340,7 @@ Partial Public Class Henka
 
                         If SCF = 1 Or SCF = 3 Then
                             Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, Mat, SCF, PreView)
-                        Else : HSetPrmText(w_FNo3, W_FNoSet, 14, 35, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, Mat)
+                        Else : HSetPrmText(w_FNo3, W_FNoSet, 14, 35, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, Mat)
                         End If
 
                         ' The average length is aligned in the same way on the column with HITM 4.
@@ -354,7 +354,7 @@ Partial Public Class Henka
 
                         If SCF = 1 Or SCF = 3 Then
                             Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, wks, SCF, PreView)
-                        Else : HSetPrmText(w_FNo3, W_FNoSet, 14, 34, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, wks)
+                        Else : HSetPrmText(w_FNo3, W_FNoSet, 14, 34, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, wks)
                         End If
                         Exit For
                     Else
@@ -398,20 +398,20 @@ Partial Public Class Henka
                                     FP1.X = Wp.X - ListD(2, MD2).HWIT / 2 * hdblk - Len(wdata) / 2 * FT3 - FT3a
                                     If SCF = 1 Or SCF = 3 Then
                                         Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, wt, SCF, PreView)
-                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 30, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, wt)
+                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 30, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, wt)
                                     End If
 
                                     FP1.X = Wp.X - ListD(2, MD2).HWIT / 2 * hdblk - Len(wdata) / 2 * FT3 - FT3a + Len(wt) * FT3
                                     If SCF = 1 Or SCF = 3 Then
                                         Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, wo, SCF, PreView)
-                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 31, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, wo)
+                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 31, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, wo)
                                     End If
 
                                     If s <> "" Then
                                         FP1.X = FP1.X + Len(wo) * FT3
                                         If SCF = 1 Or SCF = 3 Then
                                             Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, "-" & s, SCF, PreView)
-                                        Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 32, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, "-" & s)
+                                        Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 32, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, "-" & s)
                                         End If
                                     End If
                                 Case 2
@@ -424,20 +424,20 @@ Partial Public Class Henka
 
                                     If SCF = 1 Or SCF = 3 Then
                                         Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, "D", SCF, PreView)
-                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 3, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, "D")
+                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 3, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, "D")
                                     End If
 
                                     FP1.X = Wp.X - Len(wdata) * FT3
 
                                     If SCF = 1 Or SCF = 3 Then
                                         Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, wdata, SCF, PreView)
-                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 33, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, wdata)
+                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 33, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, wdata)
                                     End If
                                 Case 3
                                     FP1.X = Wp.X - Len(wdata) * FT3 - FT3a
                                     If SCF = 1 Or SCF = 3 Then
                                         Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, wdata, SCF, PreView)
-                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 35, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, wdata)
+                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 35, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, wdata)
                                     End If
                                 Case 4
                                     PrintFlg = 0
@@ -446,7 +446,7 @@ Partial Public Class Henka
 
                                     If SCF = 1 Or SCF = 3 Then
                                         Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, wdata, SCF, PreView)
-                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 34, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, wdata)
+                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 34, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, wdata)
                                     End If
 
                                     FP4.X = Wp.X
@@ -454,7 +454,7 @@ Partial Public Class Henka
                                     FP1.X = Wp.X - Len(wdata) * FT3 - FT3a
                                     If SCF = 1 Or SCF = 3 Then
                                         Tekkin.DrawFont(PV, FP1, FT3, 0.0, color3, wdata, SCF, PreView)
-                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 39, 0, 0, LSCol(2, 3), Wp.X, Wp.Y, FSTL, FSTL, 0.0, wdata)
+                                    Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 39, 0, 0, LSCol(2, 3), FP1.X, FP1.Y, FSTL, FSTL, 0.0, wdata)
                                     End If
                             End Select
                         Next MD2
