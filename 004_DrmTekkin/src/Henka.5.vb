@@ -59,6 +59,16 @@ Partial Public Class Henka
 
         '図面表示パラメータ作成
         Call CreateHenkaData(ObjName, DataPrm1, DataPrm2, DataPrm3)
+        ' A bar's first table becomes an object of its own, as 001 draws and moves only objects
+        ' with management and layout rows: on the rebar table's page (or the first object's, if
+        ' there is none), half a sheet right of it.
+        If PrevObjName > KiName Then
+            Dim Hyo As Integer = Math.Max(0, m_FileInc.KanriTbl.FindIndex(Function(k) k.HenkTekinNo = -1))
+            With m_FileInc
+                .KanriTblSet(ListTitle(2), 0, .KanriTbl(Hyo).PageNo, TekNum, True)
+                .LyJOUHOUTblSet(PrevObjName, .LyJOUHOUTbl(Hyo).GentenX + .RecVol.PaperB / 2 * .RecVol.Scl, .LyJOUHOUTbl(Hyo).GentenY, 0, 0, 0, 0, True)
+            End With
+        End If
         GFig = FigPicture.CreateGraphics
 
         Color = FigPicture.BackColor
@@ -183,6 +193,8 @@ Partial Public Class Henka
         m_FileInc.HenkaTbl = New_HenkaTbl1
         m_FileInc.RecVol.PrmDrwTblVol = PrmDrwParamRowCount
         m_FileInc.RecVol.HenkaTblVol = PassRow
+        ' The objects' extents, by which 001 picks the table up to move it.
+        m_FileInc.YuukouSet()
     End Sub
 
     Private Sub HenkaGrid_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HenkaGrid.MouseDown
