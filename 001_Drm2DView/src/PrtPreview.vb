@@ -359,6 +359,9 @@ Public Class PrtPreview
         End If
 
         If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' Mono's preview leaves its own controller on the document, which would only render
+            ' preview pages again; the next preview puts it back.
+            PreviewCtrl.Document.PrintController = New Printing.StandardPrintController
             PreviewCtrl.Document.Print()
         End If
 

@@ -190,7 +190,7 @@ Public Class EditJobTests
    End Sub
 
    <Fact>
-   Public Sub PrintDrawPutsThePageOnTheGraphics()
+   Public Sub PrintPutsThePagesOnTheGraphicsAndThePrinter()
       MainWindow.Run(
          Sub(w)
             Assert.True(w.ToolBar.KouzouDrw())
@@ -212,6 +212,36 @@ Public Class EditJobTests
                ' An object number the drawing does not have prints nothing.
                Assert.False(dp.ObjectPrintDraw(g, 999, info, pw, ph))
             End Using
+
+            ' 印刷 in the preview of the rebar drawing, OK in the print dialog: its pages reach the
+            ' default printer (CUPS PDF from stubs/print-setup.sh, files in ~/PDF).
+            Assert.True(w.ToolBar.HaikinDrw())
+            Dim dir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+            Dim before = If(Directory.Exists(dir), Directory.GetFiles(dir), {})
+            Dim preview As New PrtPreview()
+            preview.SetDrawProc(w.Main.GetLayoutFormHaikin().GetDrawProc())
+            preview.Show()
+            preview.Refresh()
+            Dim t As New Timer With {.Interval = 50}
+            AddHandler t.Tick,
+               Sub()
+                  Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.AcceptButton IsNot Nothing)
+                  If dlg Is Nothing Then Return
+                  t.Stop()
+                  dlg.AcceptButton.PerformClick()
+               End Sub
+            t.Start()
+            MainWindow.CallOn(preview, "btPrint_Click", Nothing, EventArgs.Empty)
+            t.Dispose()
+            preview.Close()
+            Dim pdf As String = ""
+            For i As Integer = 1 To 600
+               Dim found = If(Directory.Exists(dir), Directory.GetFiles(dir, "*.pdf").Except(before).FirstOrDefault(), Nothing)
+               If found IsNot Nothing Then pdf = File.ReadAllText(found, Text.Encoding.ASCII)
+               If pdf.TrimEnd().EndsWith("%%EOF") Then Exit For
+               Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal(36, Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b").Count)
          End Sub)
    End Sub
 
