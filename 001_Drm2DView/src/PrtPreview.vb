@@ -362,7 +362,19 @@ Public Class PrtPreview
             ' Mono's preview leaves its own controller on the document, which would only render
             ' preview pages again; the next preview puts it back.
             PreviewCtrl.Document.PrintController = New Printing.StandardPrintController
+            ' Mono lays a landscape page out turned already and still asks CUPS for landscape,
+            ' which turns every page after the first once more and cuts it off. Under Mono the job
+            ' goes as upright paper of the turned size instead; the settings are put back after it.
+            Dim ps As Printing.PageSettings = PreviewCtrl.Document.DefaultPageSettings
+            Dim paper As Printing.PaperSize = ps.PaperSize
+            Dim bLandscape As Boolean = ps.Landscape
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                ps.PaperSize = New Printing.PaperSize(paper.PaperName, m_nPrintInfo.nWidth, m_nPrintInfo.nHeight)
+                ps.Landscape = False
+            End If
             PreviewCtrl.Document.Print()
+            ps.PaperSize = paper
+            ps.Landscape = bLandscape
         End If
 
         dlg.Dispose()

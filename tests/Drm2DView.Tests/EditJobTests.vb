@@ -214,7 +214,7 @@ Public Class EditJobTests
             End Using
 
             ' 印刷 in the preview of the rebar drawing, OK in the print dialog: its pages reach the
-            ' default printer (CUPS PDF from stubs/print-setup.sh, files in ~/PDF).
+            ' default printer (CUPS PDF from stubs/print-setup.sh, files in ~/PDF), all upright.
             Assert.True(w.ToolBar.HaikinDrw())
             Dim dir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
             Dim before = If(Directory.Exists(dir), Directory.GetFiles(dir), {})
@@ -242,6 +242,7 @@ Public Class EditJobTests
                Threading.Thread.Sleep(100)
             Next
             Assert.Equal(36, Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b").Count)
+            Assert.DoesNotContain("/Rotate 90", pdf)
          End Sub)
    End Sub
 
