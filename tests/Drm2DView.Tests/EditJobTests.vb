@@ -131,21 +131,16 @@ Public Class EditJobTests
             Dim text = f.PrmDrwTbl(i), h = text.Prm4 * f.RecVol.Scl
             Dim p = MainWindow.CanvasPoint(form.GetDrawProc(), f, text.ObjName, text.Prm1 + h, text.Prm2 + h / 2)
 
-            ' The dialog is modal: a timer reads it, types the new value and presses OK.
+            ' The dialog is modal: it is read, the new value typed and OK pressed once it is up.
             Dim shown As String = Nothing
-            Dim t As New Windows.Forms.Timer With {.Interval = 50}
-            AddHandler t.Tick,
-               Sub()
-                  Dim dlg = Application.OpenForms.OfType(Of DimensionEdit)().FirstOrDefault()
-                  If dlg Is Nothing Then Return
-                  t.Stop()
+            form.m_nModeType = DrawProc.MODE_TYPE.DIMENSION_EDIT
+            MainWindow.WithDialog(Of DimensionEdit)(
+               Sub() MainWindow.CallOn(form, "Background_MouseDoubleClick", form, New MouseEventArgs(MouseButtons.Left, 2, p.X, p.Y, 0)),
+               Sub(dlg)
                   shown = MainWindow.Part(dlg, "txValue").Text
                   MainWindow.Part(dlg, "txValue").Text = "2050"
                   Click(dlg, "btOK_Click")
-               End Sub
-            t.Start()
-            form.m_nModeType = DrawProc.MODE_TYPE.DIMENSION_EDIT
-            MainWindow.CallOn(form, "Background_MouseDoubleClick", form, New MouseEventArgs(MouseButtons.Left, 2, p.X, p.Y, 0))
+               End Sub)
 
             Assert.Equal("2000", shown)
             Assert.Equal("2050", text.MojiRETU)
@@ -258,17 +253,9 @@ Public Class EditJobTests
             preview.SetDrawProc(w.Main.GetLayoutFormHaikin().GetDrawProc())
             preview.Show()
             preview.Refresh()
-            Dim t As New Timer With {.Interval = 50}
-            AddHandler t.Tick,
-               Sub()
-                  Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.AcceptButton IsNot Nothing)
-                  If dlg Is Nothing Then Return
-                  t.Stop()
-                  dlg.AcceptButton.PerformClick()
-               End Sub
-            t.Start()
-            MainWindow.CallOn(preview, "btPrint_Click", Nothing, EventArgs.Empty)
-            t.Dispose()
+            MainWindow.WithDialog(Of Form)(Sub() MainWindow.CallOn(preview, "btPrint_Click", Nothing, EventArgs.Empty),
+                                           Sub(dlg) dlg.AcceptButton.PerformClick(),
+                                           Function(f) f.Modal AndAlso f.AcceptButton IsNot Nothing)
             preview.Close()
             Dim pdf As String = ""
             For i As Integer = 1 To 600

@@ -6,17 +6,7 @@ Public Class MageSizeAndPrinterTests
 
    ' Runs the menu item's handler; the dialog it shows modally is worked by act once it is up.
    Private Shared Sub WithDialog(w As MainWindow, act As Action(Of MageSizeForm))
-      Dim t As New Timer With {.Interval = 50}
-      AddHandler t.Tick,
-         Sub()
-            Dim f = Application.OpenForms.OfType(Of MageSizeForm)().FirstOrDefault()
-            If f Is Nothing OrElse Not f.Visible Then Return
-            t.Stop()
-            act(f)
-         End Sub
-      t.Start()
-      w.Call("MenuItemInputMageSize_Click", Nothing, EventArgs.Empty)
-      t.Dispose()
+      MainWindow.WithDialog(Sub() w.Call("MenuItemInputMageSize_Click", Nothing, EventArgs.Empty), act)
    End Sub
 
    ' Types a value into the R cell of the bar row of diameter D, as a user edit ends.

@@ -103,6 +103,22 @@ Friend Class MainWindow
              End Function
    End Function
 
+   ' Runs show; the first open form of type T that matches, once it is up (a modal dialog that show
+   ' opens), is worked by act.
+   Public Shared Sub WithDialog(Of T As Form)(show As Action, act As Action(Of T), Optional match As Func(Of T, Boolean) = Nothing)
+      Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+      AddHandler timer.Tick,
+         Sub()
+            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (match Is Nothing OrElse match(x)))
+            If f Is Nothing Then Return
+            timer.Stop()
+            act(f)
+         End Sub
+      timer.Start()
+      show()
+      timer.Dispose()
+   End Sub
+
    ' A mouse press, move or release on the page canvas of a layout form.
    Public Shared Sub Mouse(form As LayoutForm, handler As String, x As Integer, y As Integer)
       CallOn(form, handler, form, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
