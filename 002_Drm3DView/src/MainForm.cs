@@ -95,7 +95,7 @@ namespace Drm3DView
         /// <param name="e"></param>
         private void glControl_Load(object sender, EventArgs e)
         {
-            m_glScene.InitializeScene(glControl, ref m_fileInc3D, ClientRectangle.Width, ClientRectangle.Height);
+            m_glScene.InitializeScene(glControl, ref m_fileInc3D, glControl.ClientSize.Width, glControl.ClientSize.Height);
         }
 
         /// <summary>
@@ -107,7 +107,7 @@ namespace Drm3DView
         {
             //シーン内の大きさ修正と再描画
             if (m_glScene != null)
-                m_glScene.UpdateViewDimension(ClientRectangle.Width, ClientRectangle.Height);
+                m_glScene.UpdateViewDimension(glControl.ClientSize.Width, glControl.ClientSize.Height);
             // Repaint even when there is no scene, so the control always gets a Paint after a
             // resize.
             glControl.Invalidate();

@@ -159,10 +159,14 @@ namespace Drm3DView.Tests
             string data = WriteTempFileInc3D();
             List<GlObject> objects = null;
             List<CylinderColor> colors = null;
+            System.Drawing.Size control = System.Drawing.Size.Empty;
+            int[] viewport = new int[4];
             List<string> seen = RunMain(new[] { extDll, data }, scene =>
             {
                 objects = new List<GlObject>(Field<List<GlObject>>(scene, "m_lstObject"));
                 colors = scene.SceneInfo.lstCylinderColor;
+                control = scene.ParentCtrl.ClientSize;
+                OpenTK.Graphics.OpenGL.GL.GetInteger(OpenTK.Graphics.OpenGL.GetPName.Viewport, viewport);
             });
 
             Assert.Equal(new[] { "MainForm" }, seen);
@@ -175,6 +179,8 @@ namespace Drm3DView.Tests
             CylinderColor cc = Assert.Single(colors);
             Assert.Equal(3, cc.index);
             Assert.Equal(new ColorDraw3D().GetColor(3), cc.col);
+            // The picture fills the GL control, not the form with its menu and status bar.
+            Assert.Equal(new[] { 0, 0, control.Width, control.Height }, viewport);
         }
 
         [Fact]
