@@ -106,6 +106,7 @@ namespace Drm3DView
 			// 
 			// btnCancel
 			// 
+			this.btnCancel.CausesValidation = false;
 			this.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel;
 			this.btnCancel.Location = new System.Drawing.Point(137, 260);
 			this.btnCancel.Name = "btnCancel";
