@@ -142,6 +142,7 @@ Partial Class DxfOutput
         '
         'btnCancel
         '
+        Me.btnCancel.CausesValidation = False
         Me.btnCancel.Location = New System.Drawing.Point(509, 335)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(60, 23)
