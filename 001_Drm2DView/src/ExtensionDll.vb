@@ -45,13 +45,14 @@ Public Class ExtensionDll
             ' オブジェクトの型を指定する
             Dim serializer As New XmlSerializer(GetType(ExtensionDll))
             ' 読み込むファイルを開く
-            Dim fs As New System.IO.FileStream( _
+            Using fs As New System.IO.FileStream( _
             filePath, System.IO.FileMode.Open)
 
             ' XMLファイルから読み込み、逆シリアル化する
             obj = CType(serializer.Deserialize(fs), ExtensionDll)
 
             fs.Close()
+            End Using
 
         Catch ex As Exception
             Return False
