@@ -82,12 +82,12 @@ Public Class FileHistory
             ' オブジェクトの型を指定する
             Dim serializer As New XmlSerializer(GetType(FileHistory))
             ' 書き込むファイルを開く
-            Dim fs As New System.IO.FileStream( _
+            Using fs As New System.IO.FileStream( _
             filePath, System.IO.FileMode.Create)
             ' シリアル化し、XMLファイルに保存する
             serializer.Serialize(fs, Me)
             ' 閉じる
-            fs.Close()
+            End Using
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, My.Resources.MsgBoxTitle)
@@ -110,7 +110,7 @@ Public Class FileHistory
             ' オブジェクトの型を指定する
             Dim serializer As New XmlSerializer(GetType(FileHistory))
             ' 読み込むファイルを開く
-            Dim fs As New System.IO.FileStream( _
+            Using fs As New System.IO.FileStream( _
             filePath, System.IO.FileMode.Open)
             ' XMLファイルから読み込み、逆シリアル化する
             Dim obj As FileHistory
@@ -119,7 +119,7 @@ Public Class FileHistory
             obj = CType(serializer.Deserialize(fs), FileHistory)
             Me.m_nFileList = obj.m_nFileList
             Me.m_nFileInputList = obj.m_nFileInputList
-            fs.Close()
+            End Using
 
         Catch ex As Exception
             Return False
