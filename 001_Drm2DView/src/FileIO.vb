@@ -24,12 +24,13 @@ Public Class FileIO
             ' オブジェクトの型を指定する
             Dim serializer As New XmlSerializer(GetType(FileIO))
             ' 書き込むファイルを開く
-            Dim fs As New System.IO.FileStream( _
+            Using fs As New System.IO.FileStream( _
             filePath, System.IO.FileMode.Create)
             ' シリアル化し、XMLファイルに保存する
             serializer.Serialize(fs, Me)
             ' 閉じる
             fs.Close()
+            End Using
 
         Catch ex As Exception
             ' Errors show no message here, so callers must check the returned value.
@@ -52,7 +53,7 @@ Public Class FileIO
             ' オブジェクトの型を指定する
             Dim serializer As New XmlSerializer(GetType(FileIO))
             ' 読み込むファイルを開く
-            Dim fs As New System.IO.FileStream( _
+            Using fs As New System.IO.FileStream( _
             filePath, System.IO.FileMode.Open)
             ' XMLファイルから読み込み、逆シリアル化する
             Dim obj As FileIO
@@ -63,6 +64,7 @@ Public Class FileIO
             Me.m_nHaikinFileInc = obj.m_nHaikinFileInc
 
             fs.Close()
+            End Using
 
         Catch ex As Exception
             Return False
