@@ -188,12 +188,13 @@ Module GlobalModule
             ' オブジェクトの型を指定する
             Dim serializer As New XmlSerializer(GetType(DrmInterface.InputBaseData))
             ' 書き込むファイルを開く
-            Dim fs As New System.IO.FileStream( _
+            Using fs As New System.IO.FileStream( _
             filePath, System.IO.FileMode.Create)
             ' シリアル化し、XMLファイルに保存する
             serializer.Serialize(fs, g_nInputBaseData)
             ' 閉じる
             fs.Close()
+            End Using
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, My.Resources.MsgBoxTitle)
@@ -216,11 +217,12 @@ Module GlobalModule
             ' オブジェクトの型を指定する
             Dim serializer As New XmlSerializer(GetType(DrmInterface.InputBaseData))
             ' 読み込むファイルを開く
-            Dim fs As New System.IO.FileStream( _
+            Using fs As New System.IO.FileStream( _
             filePath, System.IO.FileMode.Open)
             ' XMLファイルから読み込み、逆シリアル化する
             g_nInputBaseData = CType(serializer.Deserialize(fs), DrmInterface.InputBaseData)
             fs.Close()
+            End Using
 
         Catch ex As Exception
             ' On failure g_nInputBaseData keeps its previous value.
