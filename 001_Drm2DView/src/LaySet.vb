@@ -80,7 +80,7 @@ Public Class LaySet
         End If
 
 
-        If bFlag Then
+        If bFlag AndAlso e.RowIndex >= 0 Then
             Dim oColorDlg As New ColorDialog() ' カラーダイアログの作成
 
             ' ダイアログボックスを表示する
