@@ -230,6 +230,7 @@ Public Class LayoutForm
                 Dim bmp As New Bitmap(m_nPicturePage(0).Width, m_nPicturePage(0).Height)
                 Dim gr As Graphics = Graphics.FromImage(bmp)
                 Dim pen As Pen = New Pen(Color.Blue, 3)
+                Dim oldBmp As Image = m_nShape(0).Image
                 iMax = m_nShape.Length
                 'シェイプごとレイヤー配置
                 gr.DrawRectangle(pen, New Rectangle(1, 1, m_nPicturePage(0).Width - 3, m_nPicturePage(0).Height - 3))
@@ -251,6 +252,7 @@ Public Class LayoutForm
                 Next
                 pen.Dispose()
                 gr.Dispose()
+                If oldBmp IsNot Nothing Then oldBmp.Dispose()
             End If
         Catch ex As Exception
             Trace.WriteLine(ex.Message)
@@ -487,6 +489,7 @@ Public Class LayoutForm
             gr.DrawRectangle(pen, m_nMoveLayout.GetRect())
 
             '原点座標枠描画
+            pen.Dispose()
             pen = New Pen(Color.Lime)
             ' The origin cross uses ObjGentenX directly but converts ObjGentenY with ConvY.
             gr.DrawLine(pen, CInt(m_nMoveLayout.ObjGentenX), CInt(m_nMoveLayout.GetY1()), CInt(m_nMoveLayout.ObjGentenX), CInt(m_nMoveLayout.GetY2()))
@@ -512,6 +515,7 @@ Public Class LayoutForm
             If m_lMoveBaseLineX >= 0 Then
                 Background.Refresh()
 
+                pen.Dispose()
                 pen = New Pen(Color.Red)
                 iX1 = m_nDrawProc.SclChgX(m_lMoveBaseLineX)
                 iX2 = iX1
@@ -523,6 +527,7 @@ Public Class LayoutForm
                 If m_lMoveBaseLineY >= 0 Then
                     Background.Refresh()
 
+                    pen.Dispose()
                     pen = New Pen(Color.Red)
                     iX1 = 0
                     iX2 = iX1 + m_nDrawProc.SclChgX(m_nFileInc.RecVol.PaperB)
@@ -571,6 +576,7 @@ Public Class LayoutForm
             gr.DrawRectangle(pen, rect)
 
             '原点座標枠描画
+            pen.Dispose()
             pen = New Pen(Color.Lime)
             gr.DrawLine(pen, CInt(m_nMoveLayout.ObjGentenX) + x1, CInt(m_nMoveLayout.GetY1()) + y1, CInt(m_nMoveLayout.ObjGentenX) + x1, CInt(m_nMoveLayout.GetY2()) + y1)
             gr.DrawLine(pen, CInt(m_nMoveLayout.GetX1()) + x1, CInt(m_nDrawProc.ConvY(m_nMoveLayout.ObjGentenY)) + y1, CInt(m_nMoveLayout.GetX2()) + x1, CInt(m_nDrawProc.ConvY(m_nMoveLayout.ObjGentenY)) + y1)
@@ -605,6 +611,7 @@ Public Class LayoutForm
             If Not (m_nDrawProc Is Nothing) And (m_lMoveBaseLineX >= 0) Then
                 Background.Refresh()
 
+                pen.Dispose()
                 pen = New Pen(Color.Lime)
                 ix1 = m_nDrawProc.SclChgX(m_lMoveBaseLineX)
                 ix2 = ix1
@@ -612,6 +619,7 @@ Public Class LayoutForm
                 iy2 = m_nDrawProc.SclChgY(m_nFileInc.RecVol.PaperH)
                 gr.DrawLine(pen, ix1, iy1, ix2, iy2)
 
+                pen.Dispose()
                 pen = New Pen(Color.Red)
                 ix1 = ix1 + x1
                 ix2 = ix1
@@ -621,6 +629,7 @@ Public Class LayoutForm
             ElseIf Not (m_nDrawProc Is Nothing) And (m_lMoveBaseLineY >= 0) Then
                 Background.Refresh()
 
+                pen.Dispose()
                 pen = New Pen(Color.Lime)
                 ix1 = 0
                 ix2 = m_nDrawProc.SclChgX(m_nFileInc.RecVol.PaperB)
@@ -628,6 +637,7 @@ Public Class LayoutForm
                 iy2 = iy1
                 gr.DrawLine(pen, ix1, iy1, ix2, iy2)
 
+                pen.Dispose()
                 pen = New Pen(Color.Red)
                 ix1 = 0
                 ix2 = m_nDrawProc.SclChgX(m_nFileInc.RecVol.PaperB)
@@ -677,7 +687,7 @@ Public Class LayoutForm
                         '画面オフセット込みX軸補正
                         If e.X >= m_nPicturePage(cnt).Left And e.X <= m_nPicturePage(cnt).Left + m_nPicturePage(cnt).Width Then
                             iPage = PicturePageNameToIndex(m_nPicturePage(cnt).Name)
-                            If m_nActPictureIdx <> iPage Then
+                            If m_nActPageIdx <> iPage + HScrollBar.Value Then
                                 ' The page number uses the same slot + scrollbar value rule as
                                 ' PicturePage_Click.
                                 m_nMoveLayout.PtrKanriTbl.PageNo = iPage + HScrollBar.Value
@@ -744,6 +754,7 @@ Public Class LayoutForm
         m_lMoveBaseLineX = -1
         m_lMoveBaseLineY = -1
         Me.Cursor = Cursors.Default
+        If Me.Parent IsNot Nothing Then Me.Parent.ResetCursor()
     End Sub
 
 
@@ -768,6 +779,7 @@ Public Class LayoutForm
             'キーモード解除
             KeyMoveRelease()
             Background.Refresh()
+            pen.Dispose()
             Exit Sub
         ElseIf e.KeyCode = Keys.Enter Then
             'キー操作確定
@@ -824,6 +836,7 @@ Public Class LayoutForm
             gr.DrawRectangle(pen, rect)
 
             '原点座標枠描画
+            pen.Dispose()
             pen = New Pen(Color.Lime)
             gr.DrawLine(pen, CInt(m_nMoveLayout.ObjGentenX) + x1, CInt(m_nMoveLayout.GetY1()) + y1, CInt(m_nMoveLayout.ObjGentenX) + x1, CInt(m_nMoveLayout.GetY2()) + y1)
             gr.DrawLine(pen, CInt(m_nMoveLayout.GetX1()) + x1, CInt(m_nDrawProc.ConvY(m_nMoveLayout.ObjGentenY)) + y1, CInt(m_nMoveLayout.GetX2()) + x1, CInt(m_nDrawProc.ConvY(m_nMoveLayout.ObjGentenY)) + y1)
@@ -832,7 +845,9 @@ Public Class LayoutForm
             If MDIMain.IsInstance Then
                 MDIMain.MDIMainInstance.SetStatusBarInfo(m_nMoveLayout.pointX + x1, m_nMoveLayout.pointY - y1)
             End If
+            gr.Dispose()
         End If
+        pen.Dispose()
     End Sub
 
     '----------------------------------------------------------------------------
@@ -884,6 +899,8 @@ Public Class LayoutForm
                     End If
                     Cursor = Cursors.NoMove2D
                 End If
+                pen.Dispose()
+                gr.Dispose()
             End If
 
             If m_iSelectGroup <> -1 Then
@@ -915,6 +932,7 @@ Public Class LayoutForm
 
         '移動枠描画
         Background.Refresh()
+        pen.Dispose()
         pen = New Pen(Color.Lime)
         gr.DrawLine(pen, CSng(m_nSelectMove.xs), CSng(m_nSelectMove.ys), CSng(m_nSelectMove.xe), CSng(m_nSelectMove.ye))
 
@@ -929,6 +947,7 @@ Public Class LayoutForm
             End If
 
             '移動枠描画
+            pen.Dispose()
             pen = New Pen(Color.Red)
             gr.DrawLine(pen, CSng(m_nSelectMove.xs + iX), CSng(m_nSelectMove.ys + iY), CSng(m_nSelectMove.xe + iX), CSng(m_nSelectMove.ye + iY))
 
@@ -944,6 +963,7 @@ Public Class LayoutForm
             End If
 
             '移動枠描画
+            pen.Dispose()
             pen = New Pen(Color.Red)
             gr.DrawLine(pen, CSng(m_nSelectMove.xs + iX), CSng(m_nSelectMove.ys + iY), CSng(m_nSelectMove.xe), CSng(m_nSelectMove.ye))
 
@@ -954,6 +974,7 @@ Public Class LayoutForm
 
         ElseIf m_nSelectMove.PtrPrmDrwTbl.DrawParam = 2001 Then
             '移動枠描画
+            pen.Dispose()
             pen = New Pen(Color.Red)
             If m_nSelectMove.xs = m_nSelectMove.xe Then
                 gr.DrawLine(pen, CInt(m_nSelectMove.xs + iX), CInt(m_nMoveLayout.GetY1()), CInt(m_nSelectMove.xe + iX), CInt(m_nMoveLayout.GetY2()))
@@ -961,6 +982,8 @@ Public Class LayoutForm
                 gr.DrawLine(pen, CInt(m_nMoveLayout.GetX1()), CInt(m_nSelectMove.ys + iY), CInt(m_nMoveLayout.GetX2()), CInt(m_nSelectMove.ye + iY))
             End If
         End If
+        pen.Dispose()
+        gr.Dispose()
 
         'マウスカーソル位置情報をステータスバーに表示
         MDIMain.MDIMainInstance.SetStatusBarInfo(m_nMoveLayout.pointX + iX, m_nMoveLayout.pointY - iY)
@@ -1041,6 +1064,8 @@ Public Class LayoutForm
 
                 ' The cursor shows which way the dimension line can be dragged.
                 Cursor = IIf(m_nSelectMove.IsMoveVert(), Cursors.HSplit, Cursors.VSplit)
+                pen.Dispose()
+                gr.Dispose()
             End If
 
             If m_iSelectGroup <> -1 Then
@@ -1073,9 +1098,11 @@ Public Class LayoutForm
         Background.Refresh()
 
         '元オブジェクトの枠描画
+        pen.Dispose()
         pen = New Pen(Color.Lime)
         gr.DrawLine(pen, CSng(m_nSelectMove.xs), CSng(m_nSelectMove.ys), CSng(m_nSelectMove.xe), CSng(m_nSelectMove.ye))
 
+        pen.Dispose()
         pen = New Pen(Color.Red)
         Dim xs, xe, ys, ye As Integer
         xs = m_nSelectMove.xs
@@ -1100,6 +1127,8 @@ Public Class LayoutForm
         End If
         'オブジェクト枠描画
         gr.DrawLine(pen, CSng(xs), CSng(ys), CSng(xe), CSng(ye))
+        pen.Dispose()
+        gr.Dispose()
 
         'マウスカーソル位置情報をステータスバーに表示
         MDIMain.MDIMainInstance.SetStatusBarInfo(m_nMoveLayout.pointX + iX, m_nMoveLayout.pointY - iY)
@@ -1136,12 +1165,12 @@ Public Class LayoutForm
                 iTmp = Round(iX / (ye - ys) * (xe - xs))
                 xs = iX
                 xe = iX
-                ys = iTmp
-                ye = iTmp
+                ys = -iTmp
+                ye = -iTmp
             Else
                 iTmp = Round(iY / (xe - xs) * (ye - ys))
-                xs = iTmp
-                xe = iTmp
+                xs = -iTmp
+                xe = -iTmp
                 ys = iY
                 ye = iY
             End If
@@ -1328,13 +1357,15 @@ Public Class LayoutForm
             Exit Sub
         End If
 
+        Dim filepath As String = Nothing
         Try
             'ファイル書き込み
-            Dim filepath As String = Path.GetTempFileName()
+            filepath = Path.GetTempFileName()
             ' The data handed to the external program is g_nHaikinFileInc, not the file shown
             ' here. After a successful run it becomes this form's data.
             If FileInc.FileSave(filepath, g_nHaikinFileInc) = False Then
                 MsgBox(String.Format("一時ファイルの保存に失敗しました。[{0}]", filepath), MsgBoxStyle.Critical, My.Resources.MsgBoxTitle)
+                File.Delete(filepath)
                 Exit Sub
             End If
 
@@ -1360,6 +1391,7 @@ Public Class LayoutForm
             File.Delete(filepath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.MsgBoxTitle)
+            If filepath IsNot Nothing Then File.Delete(filepath)
         End Try
     End Sub
 

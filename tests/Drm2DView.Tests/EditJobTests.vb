@@ -197,6 +197,16 @@ Public Class EditJobTests
             Assert.Equal(count - 1, form.GetDrawProc().GetNowLayoutList().Count)
             w.Main.Undo()
             Assert.Equal(1, MainWindow.Drawing("g_nKouzouFileInc").KanriTbl(info.PtrLyJOUHOUTbl.ObjName - 1).PageNo)
+
+            ' Scrolled by one, the first thumbnail (the active page's old slot) shows page 2.
+            Dim scroll As HScrollBar = MainWindow.Part(form, "HScrollBar")
+            scroll.Value = 2
+            info = form.GetDrawProc().GetNowLayoutList()(0)
+            r = info.GetRect()
+            thumb = MainWindow.Part(form, "PicturePage1")
+            MainWindow.Mouse(form, "Background_MouseDown", r.X + r.Width \ 2, r.Y + r.Height \ 2)
+            MainWindow.Mouse(form, "Background_MouseUp", thumb.Left + thumb.Width \ 2, -5)
+            Assert.Equal(2, info.PtrKanriTbl.PageNo)
          End Sub)
    End Sub
 
