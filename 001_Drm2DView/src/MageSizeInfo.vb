@@ -138,7 +138,7 @@ Public Class MageSizeInfo
             ms.AddTekkin(25, 270.0F, 424.0F, 300.0F)
             ms.AddTekkin(29, 310.0F, 487.0F, 348.0F)
             ms.AddTekkin(32, 340.0F, 534.0F, 384.0F)
-            ms.AddTekkin(35, 370.0F, 531.0F, 420.0F)
+            ms.AddTekkin(35, 370.0F, 581.0F, 420.0F)
             ms.AddTekkin(38, 400.0F, 628.0F, 456.0F)
             ms.AddTekkin(41, 430.0F, 675.0F, 492.0F)
             ms.AddTekkin(51, 540.0F, 848.0F, 612.0F)
@@ -307,9 +307,9 @@ Public Class MageSizeInfo
 
         Dim sirial As XmlSerializer = New XmlSerializer(GetType(MageSizeInfo))
         ' FileMode.Create overwrites an existing file.
-        Dim fs As FileStream = New FileStream(filePath, FileMode.Create)
-        sirial.Serialize(fs, Me)
-        fs.Close()
+        Using fs As FileStream = New FileStream(filePath, FileMode.Create)
+            sirial.Serialize(fs, Me)
+        End Using
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.MsgBoxTitle)
             Return False
@@ -334,10 +334,11 @@ Public Class MageSizeInfo
     Public Function FileLoad(ByVal filePath As String) As Boolean
         Try
             Dim sirial As XmlSerializer = New XmlSerializer(GetType(MageSizeInfo))
-            Dim fs As FileStream = New FileStream(filePath, FileMode.Open)
-            ' This builds a separate instance. Only its public fields are read back into this one.
-            Dim msif As MageSizeInfo = CType(sirial.Deserialize(fs), MageSizeInfo)
-            fs.Close()
+            Dim msif As MageSizeInfo
+            Using fs As FileStream = New FileStream(filePath, FileMode.Open)
+                ' This builds a separate instance. Only its public fields are read back into this one.
+                msif = CType(sirial.Deserialize(fs), MageSizeInfo)
+            End Using
 
             ' The list is replaced before any row is checked, and m_iSelectIdx is overwritten
             ' next. So when this returns False, the sets hold only the rows read before the bad
