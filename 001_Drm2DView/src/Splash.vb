@@ -33,6 +33,10 @@ Public NotInheritable Class Splash
 
         mblnFlash = Not objRegFlash Is Nothing AndAlso File.Exists(mstrURL)
 
+        If Not objRegFlash Is Nothing Then
+            objRegFlash.Close()
+        End If
+
         WebBrowser1.Visible = mblnFlash
 
         If mblnFlash Then
