@@ -684,14 +684,12 @@ Public Class DxfConvertInfo
     ''' </summary>
     Public Function FileSave(ByVal filePath As String) As Boolean
         Try
-            Dim fs As System.IO.FileStream
             Dim ser As New XmlSerializer(GetType(DxfConvertInfo)) 'Serializerオブジェクトの作成
             'ファイルを開く
-            fs = New FileStream(filePath, FileMode.Create)
-            'シリアル化し、XMLファイルに書き込む
-            ser.Serialize(fs, Me)
-            '閉じる
-            fs.Close()
+            Using fs As New FileStream(filePath, FileMode.Create)
+                'シリアル化し、XMLファイルに書き込む
+                ser.Serialize(fs, Me)
+            End Using
         Catch oEx As Exception
             MsgBox(oEx.Message, MsgBoxStyle.Critical)
             Return False
