@@ -548,6 +548,7 @@ Partial Public Class DxfOutput
         Dim mf As FileInc.T_PrmDrwTbl3
         For Each mf In m_FileInc.PrmDrwTbl
             Select Case mf.ObjName
+                Case Is > m_FileInc.KanriTbl.Count
                 Case Is > 0
                     ' This count sets the progress bar maximum. It includes objects whose layer is
                     ' later skipped, which is why the bar is set to DrwCnt again at the end.
@@ -833,7 +834,7 @@ Partial Public Class DxfOutput
         If (m_bUseDefaultColor) Or (color = 0) Or (color > 8) Then
             If m_bUseDefaultColor And m_bAddDefaultColorNo Then
 
-                LayName = m_DxfConvertInfo.m_lstConvLayer(LayNum - 1).DxfLayerName
+                LayName = ConvLayer(LayNum)
 
                 ' 256 is the DXF colour by layer. It is used when the converted layer name is not
                 ' found among the DXF layers or when its number is not added.

@@ -98,7 +98,7 @@ Partial Public Class SxfOutput
         For Each DrwTbl3 As DrmInterface.FileInc.T_PrmDrwTbl3 In Me.FileInc.PrmDrwTbl
             ' Text elements (DataElm 2) on layer 15 give the title; several on one page are joined
             ' with ", ".
-            If DrwTbl3.Layer = 15 AndAlso DrwTbl3.DataElm = 2 Then
+            If DrwTbl3.Layer = 15 AndAlso DrwTbl3.DataElm = 2 AndAlso DrwTbl3.ObjName <= Me.FileInc.KanriTbl.Count Then
                 Dim PageNo As Short = Me.FileInc.KanriTbl(DrwTbl3.ObjName - 1).PageNo
                 Dim Idx As Short = PageNo - 1
                 If Idx < 36 Then

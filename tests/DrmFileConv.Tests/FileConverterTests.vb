@@ -83,6 +83,23 @@ Public Class FileConverterTests
    End Sub
 
    <Fact>
+   Public Sub DxfExportKeepsLayerZeroAndSkipsObjectsPastTheTable()
+      Dim file = Path.Combine(Dir, "zero.dxf")
+      Dim data = Drawing()
+      ' Layer 0 goes to DXF layer "0", whose colour (3) the default options look up.
+      data.PrmDrwTbl.Add(New FileInc.T_PrmDrwTbl3 With {.ObjName = 1, .DataElm = 11, .Layer = 0, .Prm3 = 100})
+      data.PrmDrwTbl.Add(New FileInc.T_PrmDrwTbl3 With {.ObjName = 3, .DataElm = 11, .Layer = 8, .Prm3 = 100})
+      Dim driver As New DialogDriver
+      ExportDxf(driver, data, file)
+
+      Assert.Empty(driver.Messages)
+      Dim lines = Entities(file).Where(Function(e) e(0).Value = "LINE").ToList()
+      Assert.Equal(2, lines.Count)
+      Dim zero = lines.Single(Function(e) e.First(Function(p) p.Key = 8).Value = "0")
+      Assert.Equal(3.0, Num(zero, 62))
+   End Sub
+
+   <Fact>
    Public Sub DxfExportWithoutFileNameShowsMessageAndWritesNothing()
       Dim driver As New DialogDriver
       ExportDxf(driver, Drawing(), "")
