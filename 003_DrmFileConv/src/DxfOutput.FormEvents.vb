@@ -277,6 +277,7 @@ Partial Public Class DxfOutput
                     ' コンボボックスが空以外ならForm上で表示されているアイテムを初期設定
                     If m_DxfConvertInfo.m_otherConvStyle <> "" Then
                         ' スタイル名が""以外ならスタイル名にあうアイテムを選択
+                        cmbOtherStyle.SelectedIndex = 0
                         For iRowIndex = 0 To cmbOtherStyle.Items.Count - 1
                             If cmbOtherStyle.Items(iRowIndex) = m_DxfConvertInfo.m_otherConvStyle Then
                                 cmbOtherStyle.SelectedIndex = iRowIndex
