@@ -218,7 +218,7 @@ Public Class SxfWrapper : Implements IDisposable
         Public Const Chain As String = "chain"
         Public Const Chain_Double_Dash As String = "chain double dash"
         Public Const Dashed_Dotted As String = "dashed dotted"
-        Public Const DoubleDashed_Dotted As String = "Double-dashed dotted"
+        Public Const DoubleDashed_Dotted As String = "double-dashed dotted"
         Public Const Dashed_DoubleDotted As String = "dashed double-dotted"
         Public Const DoubleDashed_DoubleDotted As String = "double-dashed double-dotted"
         Public Const Dashed_TriplicateDotted As String = "dashed triplicate-dotted"
@@ -281,7 +281,7 @@ Public Class SxfWrapper : Implements IDisposable
         Public name As String ' 線種名称
         <MarshalAs(UnmanagedType.I4)>
         Public segment As Integer ' 構成セグメント数
-        <MarshalAs(UnmanagedType.LPArray, ArraySubType:=UnmanagedType.R8, SizeConst:=8)>
+        <MarshalAs(UnmanagedType.ByValArray, ArraySubType:=UnmanagedType.R8, SizeConst:=8)>
         Public pitch() As Double ' ピッチ
     End Structure
 
@@ -1360,8 +1360,8 @@ Public Class SxfWrapper : Implements IDisposable
 
     Private IsInitialize As Boolean = False
     ''' <summary>
-    ''' Set by every thrown library error and cleared only by Close, so the next Close after any
-    ''' failure skips checking its own result.
+    ''' Set by every thrown library error and cleared by Close and by a successful Initialize, so
+    ''' the next Close after a failure since the open skips checking its own result.
     ''' </summary>
     Private IsRaisedException As Boolean = False
 
@@ -1445,6 +1445,7 @@ Public Class SxfWrapper : Implements IDisposable
 
         ' Reached only when CheckAndThrowError did not throw, so a failed open leaves the instance
         ' uninitialised and Close does nothing.
+        IsRaisedException = False
         IsInitialize = True
     End Sub
 
