@@ -28,9 +28,9 @@ Public Class ClipBoard
     Public Shared Function FileSave(ByVal filePath As String, ByRef obj As ClipBoard) As Boolean
         Try
             Dim serializer As XmlSerializer = New XmlSerializer(GetType(ClipBoard))
-            Dim stream As FileStream = New FileStream(filePath, FileMode.Create)
-            serializer.Serialize(stream, obj) ' シリアライズする
-            stream.Close()
+            Using stream As FileStream = New FileStream(filePath, FileMode.Create)
+                serializer.Serialize(stream, obj) ' シリアライズする
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -39,10 +39,10 @@ Public Class ClipBoard
     Public Shared Function FileLoad(ByVal filePath As String, ByRef obj As ClipBoard) As Boolean
         Try
             Dim serializer As XmlSerializer = New XmlSerializer(GetType(ClipBoard))
-            Dim stream As FileStream = New FileStream(filePath, FileMode.Open)
-            ' If loading fails, obj keeps its previous value.
-            obj = serializer.Deserialize(stream) ' デシリアライズする
-            stream.Close()
+            Using stream As FileStream = New FileStream(filePath, FileMode.Open)
+                ' If loading fails, obj keeps its previous value.
+                obj = serializer.Deserialize(stream) ' デシリアライズする
+            End Using
         Catch ex As Exception
             Return False
         End Try
