@@ -21,9 +21,9 @@ Public Class ClsSDWeight
     Public Shared Function FileSave(ByVal filePath As String, ByRef obj As ClsSDWeight) As Boolean
         Try
             Dim xmlserializer As New System.Xml.Serialization.XmlSerializer(GetType(ClsSDWeight))
-            Dim fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
-            xmlserializer.Serialize(fs1, obj)
-            fs1.Close()
+            Using fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+                xmlserializer.Serialize(fs1, obj)
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -35,9 +35,9 @@ Public Class ClsSDWeight
     Public Shared Function FileLoad(ByVal filePath As String, ByRef obj As ClsSDWeight) As Boolean
         Try
             Dim xmlserializer As New System.Xml.Serialization.XmlSerializer(GetType(ClsSDWeight))
-            Dim fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
-            obj = CType(xmlserializer.Deserialize(fs1), ClsSDWeight)
-            fs1.Close()
+            Using fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
+                obj = CType(xmlserializer.Deserialize(fs1), ClsSDWeight)
+            End Using
         Catch ex As Exception
             Return False
         End Try
