@@ -176,7 +176,7 @@ Public Class Draw
 
                     Case 32     ' 円弧中心指示後
                         drwpen.Color = drwcolor0
-                        drawarcs(g, drwpen, CInt(DwX0 + DPT(DPN).FX1), CInt(DwY0 - DPT(DPN).FY1), CInt(DPT(DPN).FP1), CInt(DPT(DPN).FP1), CInt(DPT(DPN).FP2), CInt(StcAng))
+                        drawarcs(g, drwpen, CInt(DwX0 + DPT(DPN).FX1), CInt(DwY0 - DPT(DPN).FY1), CInt(DPT(DPN).FP1), CInt(DPT(DPN).FP1), CInt(DPT(DPN).FP2 * 180 / 3.14159265358979), CInt(StcAng * 180 / 3.14159265358979))
                         drwpen.Color = drwcolor0
                         g.DrawLine(drwpen, CInt(DwX0 + DPT(DPN).FX1), CInt(DwY0 - DPT(DPN).FY1), DwX0 + StcX, DwY0 - StcY)
 
@@ -190,7 +190,7 @@ Public Class Draw
                     Case 42     ' 面取り２回目後
                         drwpen.Color = drwcolor0
                         If StcR > 0 Then
-                            drawarcs(g, drwpen, DwX0 + StcX, DwY0 - StcY, CInt(StcR), CInt(StcR), CInt(StcAs), CInt(StcAe))
+                            drawarcs(g, drwpen, DwX0 + StcX, DwY0 - StcY, CInt(StcR), CInt(StcR), CInt(StcAs * 180 / 3.14159265358979), CInt(StcAe * 180 / 3.14159265358979))
                         End If
                         drwpen.Color = drwcolor0
                         g.DrawLine(drwpen, CInt(DwX0 + DPT(WkN1).FX1), CInt(DwY0 - DPT(WkN1).FY1), CInt(DwX0 + DPT(WkN1).FP1), CInt(DwY0 - DPT(WkN1).FP2))
@@ -236,6 +236,7 @@ Public Class Draw
             Case "DrawLineTool"
                 Status1Text.Text = "直線の始点を指示..."
                 Status2Text.Text = ""
+                DropPendingEntry()
                 CmdNum = 10
                 selectedIcon = 1
                 UpdateIcon()
@@ -243,6 +244,7 @@ Public Class Draw
             Case "DrawCircleTool"
                 Status1Text.Text = "円の中心を指示..."
                 Status2Text.Text = ""
+                DropPendingEntry()
                 CmdNum = 20
                 selectedIcon = 2
                 UpdateIcon()
@@ -250,6 +252,7 @@ Public Class Draw
             Case "DrawArcTool"
                 Status1Text.Text = "円弧の中心を指示..."
                 Status2Text.Text = ""
+                DropPendingEntry()
                 CmdNum = 30
                 selectedIcon = 3
                 UpdateIcon()
@@ -260,6 +263,7 @@ Public Class Draw
                 ' Clears picks left over from selection, so the fillet starts fresh.
                 WkN1 = 0
                 WkN2 = 0
+                DropPendingEntry()
                 CmdNum = 40
                 selectedIcon = 4
                 UpdateIcon()
@@ -275,11 +279,23 @@ Public Class Draw
             Case "SelectTool"
                 Status1Text.Text = "描画データを指示(削除:[DEL]ｷｰを押す)..."
                 Status2Text.Text = ""
+                DropPendingEntry()
                 CmdNum = 100
                 WkN1 = 0
                 selectedIcon = 0
                 UpdateIcon()
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' Drops the entry still being built when another tool is chosen: the open slot of a line, or
+    ''' a circle or arc whose radius is not yet set.
+    ''' </summary>
+    Private Sub DropPendingEntry()
+        If (CmdNum = 11) Or (CmdNum = 21) Or (CmdNum = 31) Then
+            DPN = DPN - 1
+            CountText.Text = Format(UBound(DPT) - DPN, "0")
+        End If
     End Sub
 
     Private Sub UncheckToolIcon(ByVal type As Integer)
@@ -366,11 +382,11 @@ Public Class Draw
                 yscale = 200 / (MinMaxData.Ymax - MinMaxData.Ymin)
             End If
 
-            ' xscale is used only when it is positive and below yscale. Otherwise yscale is used
+            ' xscale is used only when it is positive and below yscale, or yscale is 0. Otherwise yscale is used
             ' when positive, else 1. Example: x from 0 to 800 and y from 0 to 100 give xscale 0.5
             ' and yscale 2, so scale is 0.5. The centre is (400, 50), and the point (800, 100)
             ' becomes (200, 25).
-            If (xscale > 0) And (xscale < yscale) Then
+            If (xscale > 0) And ((xscale < yscale) Or (yscale = 0)) Then
                 scale = xscale
             Else
                 If yscale > 0 Then
@@ -435,8 +451,14 @@ Public Class Draw
                 fn = openFileDialog1.FileName
 
                 nofl = FreeFile()    ' 未使用のファイル番号を取得する
+                Err.Clear()
                 FileOpen(nofl, fn, OpenMode.Input)
                 Input(nofl, NoDat)
+                If (Err.Number <> 0) Or (NoDat < 0) Or (NoDat > UBound(DPT)) Then
+                    FileClose(nofl)
+                    MsgBox("摘要鉄筋形状ﾌｧｲﾙを読み込めません。")
+                    Exit Sub
+                End If
                 For I = 1 To NoDat
                     tmp = LineInput(nofl)
                     fields = tmp.Split(","c)
@@ -446,10 +468,15 @@ Public Class Draw
                     DPT(I).FP1 = CDbl(fields(3))
                     DPT(I).FP2 = CDbl(fields(4))
                     DPT(I).FP3 = CDbl(fields(5))
+                    If Err.Number <> 0 Then
+                        NoDat = I - 1
+                        MsgBox("摘要鉄筋形状ﾌｧｲﾙを読み込めません。")
+                        Exit For
+                    End If
 
                 Next I
                 FileClose(nofl)
-                ' DPN takes the count from the first value in the file.
+                ' DPN takes the count from the first value in the file, or the entries read before an error.
                 DPN = NoDat
             End If
         Else
@@ -603,6 +630,8 @@ Public Class Draw
                     CmdNum = CmdNum + 1
                     XorFlag = 0
                 Case 11 '直線
+                    ' The second press of a double-click is left to the DoubleClick handler.
+                    If e.Clicks > 1 Then Exit Select
                     If ZahyoType = -1 Then
                         If Math.Abs(Wx1 - DPT(DPN).FX1) > Math.Abs(Wy1 - DPT(DPN).FY1) Then
                             Wy1 = DPT(DPN).FY1
@@ -1249,7 +1278,10 @@ L2000:
                         CEnd = DPT(I).FP3
                         ' For an arc that crosses angle 0, 2π is added to the end so the range
                         ' becomes a single interval. Example: 5.5 to 0.5 becomes 5.5 to 6.78.
-                        If CStart > CEnd Then CEnd = CEnd + (3.14159265358979 * 2)
+                        If CStart > CEnd Then
+                            CEnd = CEnd + (3.14159265358979 * 2)
+                            If ArcAngle < CStart Then ArcAngle = ArcAngle + (3.14159265358979 * 2)
+                        End If
                         If (ArcAngle >= CStart) And (ArcAngle <= CEnd) Then
                             WBack = I
                             Wse = CLn
