@@ -83,9 +83,9 @@ Partial Public Class Henka
 
             ' BuzulSeq + 1 rows are drawn: the bars plus the averages row. If they don't fit in
             ' the first block, they spill into continuation blocks placed side by side. For
-            ' example, 41 rows with jhi 15 and FTAV 17 gives Fix(26 / 17) + 2 = 3 blocks.
+            ' example, 41 rows with jhi 15 and FTAV 17 gives Fix((26 + 16) / 17) + 1 = 3 blocks.
             If jhi < BuzulSeq + 1 Then
-                FTA = Fix((BuzulSeq + 1 - jhi) / FTAV) + 2
+                FTA = Fix((BuzulSeq + 1 - jhi + FTAV - 1) / FTAV) + 1
                 i = jhi
             Else
                 FTA = 1
@@ -100,8 +100,8 @@ Partial Public Class Henka
             If SCF = 1 Then
                 ' The extent covers FTA blocks of width Minyou with gaps of 5 * hdblk between
                 ' them, the same spacing used to step each block.
-                MMx.Xmin = BufPos.X : MMx.Xmax = BufPos.X + Minyou * FTA + 5.0 * hdblk * (FTA - 1)
-                MMx.Ymin = BufPos.Y - (TmpMax + FT1) : MMx.Ymax = BufPos.Y
+                MMx.Xmin = Pos.X : MMx.Xmax = Pos.X + Minyou * FTA + 5.0 * hdblk * (FTA - 1)
+                MMx.Ymin = Pos.Y - (TmpMax + FT1) : MMx.Ymax = Pos.Y
                 ' Fitting the table into 90% of the view leaves a margin.
                 PrtZmX = hsx * 0.9 : PrtZmY = (hsy - SHH) * 0.9
                 PV.PSC = CalcViewScale(MMx, PrtZmX, PrtZmY)
@@ -136,9 +136,9 @@ Partial Public Class Henka
             BufPos.X = Pos.X : Pen1 = New Pen(color0)
             For MT = 1 To FTA
                 BufPos.Y = Pos.Y
-                ' The first and middle blocks use the full first-block height. Only a last block,
-                ' when there is more than one, is cut to its remaining rows.
-                If MT = 1 Or MT < FTA Then
+                ' The first block uses the full first-block height. Each later block holds a full
+                ' FTAV rows or, for the last block, its remaining rows.
+                If MT = 1 Then
                     Wp.X = BufPos.X : Wp.Y = BufPos.Y
                     FP1.X = Wp.X : FP1.Y = Wp.Y - TmpMax
                     FP2.X = FP1.X + Minyou : FP2.Y = FP1.Y
@@ -147,7 +147,7 @@ Partial Public Class Henka
                     ' The last block holds only the remaining rows. For example, with 41 rows, jhi
                     ' 15 and FTAV 17, block 3 gets 40 - 15 - 17 + 1 = 9 rows, and 15 + 17 + 9 =
                     ' 41.
-                    If BuzulSeq + 1 > (jhi + FTAV * MT) Then
+                    If BuzulSeq + 1 > (jhi + FTAV * (MT - 1)) Then
                         i = FTAV
                     Else
                         i = BuzulSeq - jhi - FTAV * (MT - 2) + 1
@@ -239,7 +239,7 @@ Partial Public Class Henka
 
                     If ListD(2, MD1).HST2 <> "" Then
                         FP1.Y = Wp.Y - SL2 / 2 * hdblk - FT22 - 0.5 * hdblk
-                        FP1.X = Wp.X + ListD(2, MD1).HWIT / 2 * hdblk - Len(ListD(2, MD1).HST2) / 2 * FT21
+                        FP1.X = Wp.X + ListD(2, MD1).HWIT / 2 * hdblk - Len(ListD(2, MD1).HST2) / 2 * FT22
                         If SCF = 1 Or SCF = 3 Then
                             Tekkin.DrawFont(PV, FP1, FT22, 0.0, color2, ListD(2, MD1).HST2, SCF, PreView)
                         Else : HSetPrmText(w_FNo3, W_FNoSet, 13, 3, 0, 0, _
@@ -292,7 +292,7 @@ Partial Public Class Henka
             ' The first loop changed i for the last block, so the split is worked out again here
             ' before the value rows are placed.
             If jhi < BuzulSeq + 1 Then
-                FTA = Fix((BuzulSeq + 1 - jhi) / FTAV) + 2
+                FTA = Fix((BuzulSeq + 1 - jhi + FTAV - 1) / FTAV) + 1
                 i = jhi
             Else
                 FTA = 1
@@ -483,6 +483,7 @@ Partial Public Class Henka
             ' Runs on every exit. w_FNo3 is nonzero only when the parameter file was opened.
             If FNo > 0 Then FileClose(FNo)
             If w_FNo3 > 0 Then FileClose(w_FNo3)
+            If Pen1 IsNot Nothing Then Pen1.Dispose()
         End Try
 
     End Sub

@@ -763,6 +763,8 @@ Partial Public Class Tekkin
         End If
 
         FileClose(Lng)
+        MM5.Dispose()
+        MM10.Dispose()
 
     End Sub
 

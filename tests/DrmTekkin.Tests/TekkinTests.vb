@@ -440,6 +440,31 @@ Public Class TekkinTests
       End Try
    End Sub
 
+   ' With the table 80 mm high, the first block takes 4 rows and each further block 14, so 17
+   ' bars and the averages row fill two blocks exactly.
+   <Fact>
+   Public Sub HenkaOK_DrawsATableThatFillsItsBlocksExactly()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Dim rows = Enumerable.Range(1, 17).Select(Function(i) New Object() {"S1-" & i, 16, 1, 1000 + i, 200}).ToArray()
+      Dim h As Henka = OpenHenka(path, rows)
+      Try
+         ListH(2, 1) = 800
+         Answer(DialogResult.Yes)
+         Click(h, "OKButton_Click")
+
+         Dim saved As New FileInc
+         Assert.True(FileInc.FileLoad(path, saved))
+         Dim texts = saved.PrmDrwTbl.Where(Function(p) p.ObjName = 2 And p.DataElm = 2).Select(Function(p) Trim(p.MojiRETU)).ToList()
+         Assert.Equal(2, texts.Where(Function(s) s = "記号").Count())
+         Assert.Equal({"平均", "17", "1209"}, texts.Skip(texts.Count - 3))
+      Finally
+         h.Dispose()
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
    <Fact>
    Public Sub HenkaSort_OrdersRowsByLength()
       Dim path As String = System.IO.Path.GetTempFileName()
