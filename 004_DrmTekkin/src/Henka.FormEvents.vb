@@ -77,7 +77,9 @@ Partial Public Class Henka
         Call CreateHenkaData(l, k, j, i)
 
         Dim color As System.Drawing.Color = FigPicture.BackColor
-        Call DrawHenkaHyo(vec, 2, FigPicture.CreateGraphics(), color)
+        Dim g As Graphics = FigPicture.CreateGraphics()
+        Call DrawHenkaHyo(vec, 2, g, color)
+        g.Dispose()
         Call ReplaceHenkaHyo(WkTekTbl(TekBango).TekkinBango)
         ' With bars in the table, the bar's row takes their average length, its masses computed as
         ' the main table computes them; HenkaButton_Click shows them once this closes.
@@ -165,7 +167,9 @@ Partial Public Class Henka
 
         Call CreateHenkaData(l, k, j, i)
         Dim color As System.Drawing.Color = FigPicture.BackColor
-        Call DrawHenkaHyo(vec, 3, FigPicture.CreateGraphics(), color)
+        Dim g As Graphics = FigPicture.CreateGraphics()
+        Call DrawHenkaHyo(vec, 3, g, color)
+        g.Dispose()
         ' PreView draws and prints through these, as after the preview button.
         HenkaH = Me
         PrevData = 2

@@ -73,6 +73,7 @@ Partial Public Class Henka
 
         Color = FigPicture.BackColor
         Call DrawHenkaHyo(Aligner, 2, GFig, Color)
+        GFig.Dispose()
 
         '変更表設定
         '通常の欄の作成
@@ -262,6 +263,7 @@ Partial Public Class Henka
         Color = Drawing.Color.White
         TempTekNum = WkTekTbl(TekBango).TekkinBango
         Call HenkaLogic.DrawHenkaHyoFig(TempTekNum, Org, PrevParam, 4, GFig, Color)
+        GFig.Dispose()
         ' Refresh shows the updated Image at once.
         FigPicture.Refresh()
 

@@ -466,6 +466,7 @@ Partial Public Class Tekkin
 
         col = FigPicture.BackColor
         Call DrawTekkinHyo(Cad, 2, h, col)
+        h.Dispose()
 
         ReplaceTekkinHyo()
         ReplaceTekiyouTbl()

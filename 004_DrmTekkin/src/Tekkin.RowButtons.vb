@@ -338,6 +338,7 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
         g = FigPicture.CreateGraphics()
         BackColor = FigPicture.BackColor
         DrawTekkinHyo(CadData, 3, g, BackColor)
+        g.Dispose()
 
         ' PreView draws and prints through these, as after the preview button.
         TekkinH = Me
