@@ -273,10 +273,10 @@ Partial Public Class Henka
         TextInp1.Text = Format(ListH(2, 4) / 10, "0.0") 'Item Split.
         TextInp2.Text = Format(ListH(2, 2) / 10, "0.0") 'Item Height
         TextInp3.Text = Format(ListH(2, 3) / 10, "0.0")
-        TextInp4.Text = Format(LSFntH(1, 1) / 10, "0.0")
-        TextInp5.Text = Format(LSFntH(1, 2) / 10, "0.0")
+        TextInp4.Text = Format(LSFntH(2, 1) / 10, "0.0")
+        TextInp5.Text = Format(LSFntH(2, 2) / 10, "0.0")
         TextInp6.Text = Format(LSFntH(1, 3) / 10, "0.0")
-        TextInp7.Text = Format(LSFntH(1, 4) / 10, "0.0")
+        TextInp7.Text = Format(LSFntH(2, 4) / 10, "0.0")
 
         ColCombo0.SelectedIndex = Mid(Str(LSCol(2, 1)), 2)
         ColCombo1.SelectedIndex = Mid(Str(LSCol(2, 2)), 2)

@@ -226,7 +226,7 @@ Module HenkaLogic
 
         objI.setValue(Section, "表タイトル文字", Str(LSFntH(2, 1)))
         objI.setValue(Section, "項目名文字", Str(LSFntH(2, 2)))
-        objI.setValue(Section, "数量文字", Str(LSFntH(2, 3)))
+        objI.setValue(Section, "数量文字", Str(LSFntH(2, 4)))
 
 
         objI.setValue(Section, "表タイトル文字色", Str(LSCol(2, 7)))
@@ -423,6 +423,7 @@ Module HenkaLogic
                         Case 1  ' 選択された作表
                             If wk.Layer = 11 And wk.PenNo = 1 Then p1.Width = 2.0
                             Call drawarcs(PreView, p1, PrevPosX(CADPrev, P.x), PrevPosY(CADPrev, P.y), R, R, 0, 360)
+                            p1.Width = 1.0
                         Case 4  ' 選択以外の作表
                             If wk.Layer = 11 And wk.PenNo = 1 Then p1.Width = 2.0
                             Call drawarcs(PreView, p1, PrevPosX(CADPrev, P.x), PrevPosY(CADPrev, P.y), R, R, 0, 360)
@@ -450,6 +451,7 @@ Module HenkaLogic
                         Case 1  ' 選択された作表
                             If wk.Layer = 11 And wk.PenNo = 1 Then p1.Width = 2.0
                             Call drawarcs(PreView, p1, CInt(PrevPosX(CADPrev, P.x)), CInt(PrevPosY(CADPrev, P.y)), R, R, B * 180 / PAI, A * 180 / PAI)
+                            p1.Width = 1.0
                         Case 4  ' 選択以外の作表
                             If wk.Layer = 11 And wk.PenNo = 1 Then p1.Width = 2.0
                             Call drawarcs(PreView, p1, CInt(PrevPosX(CADPrev, P.x)), CInt(PrevPosY(CADPrev, P.y)), R, R, B * 180 / PAI, A * 180 / PAI)
@@ -476,6 +478,7 @@ Module HenkaLogic
             End Select
 
         Next
+        p1.Dispose()
 
     End Sub
     Private Sub copyPrmDrwTbl3(ByRef src As FileInc.T_PrmDrwTbl3, ByRef dst As FileInc.T_PrmDrwTbl3)
