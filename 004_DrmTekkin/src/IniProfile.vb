@@ -100,9 +100,10 @@ Public Class IniProfile
     Public Shared Function FileSave(ByVal filePath As String, ByRef obj As IniProfile) As Boolean
         Try
             Dim xs As New XmlSerializer(GetType(IniProfile))
-            Dim Fs As New FileStream(filePath, FileMode.Create)
-            xs.Serialize(Fs, obj)
-            Fs.Close()
+            Using Fs As New FileStream(filePath, FileMode.Create)
+                xs.Serialize(Fs, obj)
+                Fs.Close()
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -116,10 +117,11 @@ Public Class IniProfile
     Public Shared Function FileLoad(ByVal filePath As String, ByRef obj As IniProfile) As Boolean
         Try
             Dim xs As New XmlSerializer(GetType(IniProfile))
-            Dim Fs As New FileStream(filePath, FileMode.Open)
-            ' obj is replaced only on success; on any error it is left unchanged.
-            obj = CType(xs.Deserialize(Fs), IniProfile)
-            Fs.Close()
+            Using Fs As New FileStream(filePath, FileMode.Open)
+                ' obj is replaced only on success; on any error it is left unchanged.
+                obj = CType(xs.Deserialize(Fs), IniProfile)
+                Fs.Close()
+            End Using
         Catch ex As Exception
             Return False
         End Try
