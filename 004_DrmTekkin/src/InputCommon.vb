@@ -61,8 +61,8 @@ Public MustInherit Class InputCommon
 
         ' A negative count runs to the last row or column. Example: startRow 2, RowCount 10,
         ' numRow -1 gives endRow 9; numRow 3 gives endRow 4.
-        Dim endRow As Integer = (IIf(numRow < 0, sheet.RowCount - startRow, startRow + numRow)) - 1
-        Dim endCol As Integer = (IIf(numCol < 0, sheet.ColumnCount - startCol, startCol + numCol)) - 1
+        Dim endRow As Integer = (IIf(numRow < 0, sheet.RowCount, startRow + numRow)) - 1
+        Dim endCol As Integer = (IIf(numCol < 0, sheet.ColumnCount, startCol + numCol)) - 1
 
         For row As Integer = startRow To endRow
             For col As Integer = startCol To endCol
