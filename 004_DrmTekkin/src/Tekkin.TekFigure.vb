@@ -24,7 +24,10 @@ Partial Public Class Tekkin
         sg.Clear(Color.White)
         ' Clearing comes before this check, so an empty element list still wipes the previous
         ' sketch.
-        If DPN = 0 Then Exit Sub
+        If DPN = 0 Then
+            sg.Dispose()
+            Exit Sub
+        End If
 
         TekFigureArea(MMM)
 
@@ -100,6 +103,8 @@ Partial Public Class Tekkin
                      DPT(i).FP1 * picRatio, DPT(i).FP1 * picRatio, DPT(i).FP2 * 180 / 3.14159265358979, DPT(i).FP3 * 180 / 3.14159265358979)
             End Select
         Next i
+        spen.Dispose()
+        sg.Dispose()
         FigPicture.Refresh()
     End Sub
 
@@ -161,7 +166,10 @@ Partial Public Class Tekkin
         '初期設定
 
         yesno = MsgBox("登録されている摘要図形状ﾃﾞｰﾀを削除します．", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "摘要形状図ﾃﾞｰﾀの削除")
-        If yesno = MsgBoxResult.No Then Exit Sub
+        If yesno = MsgBoxResult.No Then
+            sg.Dispose()
+            Exit Sub
+        End If
 
         CopySheetToWkTbl()
         '摘要図の削除
@@ -173,6 +181,7 @@ Partial Public Class Tekkin
             Kill(wFile)
             sg.Clear(color8)
         End If
+        sg.Dispose()
 
     End Sub
     Private Sub DeleteWorkFile()
@@ -277,9 +286,8 @@ Partial Public Class Tekkin
                 End If
             End If
         Next
-        ' The group still being collected is written here, only when its code matches that of the
-        ' table's final row.
-        If wTekiyouBango = m_FileInc.TekiyouTbl(m_FileInc.TekiyouTbl.Count - 1).TekiyouCODE Then
+        ' The group still being collected is written here, whenever a group has been started.
+        If wTekiyouBango > 0 Then
             WriteTekFigData(wTekiyouBango)
         End If
     End Sub

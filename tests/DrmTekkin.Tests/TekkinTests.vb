@@ -184,6 +184,34 @@ Public Class TekkinTests
    End Sub
 
    <Fact>
+   Public Sub StartWithBarsWithoutShapes_ClearsTheFigure()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      m_FileInc = Drawing(True)
+      m_FileInc.TekiyouTbl.Clear()
+      FileInc.FileSave(path, m_FileInc)
+      ' A message box from the start is noted and closed; the timer stops with the test.
+      Dim shown As New List(Of String)
+      Dim t As New Timer With {.Interval = 200}
+      AddHandler t.Tick, Sub()
+                            For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                               shown.Add(f.Text)
+                               f.Close()
+                            Next
+                         End Sub
+      t.Start()
+      Dim frm As New Tekkin()
+      Try
+         Application.DoEvents()
+         Assert.Empty(shown)
+         Assert.NotNull(CType(Member(frm, "FigPicture"), PictureBox).Image)
+      Finally
+         t.Stop()
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
    Public Sub InsertClearAndDeleteRows()
       Dim path As String = System.IO.Path.GetTempFileName()
       Dim frm As Tekkin = Open(True, path)
