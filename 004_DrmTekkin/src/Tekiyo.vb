@@ -23,9 +23,9 @@ Public Class Tekiyo
     Public Shared Function FileSave(ByVal filePath As String, ByRef obj As Tekiyo) As Boolean
         Try
             Dim xmlserializer As New System.Xml.Serialization.XmlSerializer(GetType(Tekiyo))
-            Dim fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
-            xmlserializer.Serialize(fs1, obj)
-            fs1.Close()
+            Using fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+                xmlserializer.Serialize(fs1, obj)
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -38,9 +38,10 @@ Public Class Tekiyo
     Public Shared Function FileLoad(ByVal filePath As String, ByRef obj As Tekiyo) As Boolean
         Try
             Dim xmlserializer As New System.Xml.Serialization.XmlSerializer(GetType(Tekiyo))
-            Dim fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
-            obj = CType(xmlserializer.Deserialize(fs1), Tekiyo)
-            fs1.Close()
+            Using fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
+                obj = CType(xmlserializer.Deserialize(fs1), Tekiyo)
+                fs1.Close()
+            End Using
         Catch ex As Exception
             Return False
         End Try
