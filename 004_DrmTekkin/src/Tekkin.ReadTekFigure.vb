@@ -145,14 +145,16 @@ Partial Public Class Tekkin
                                     GlobalModule.DPT(GlobalModule.DPN).FP1 = GlobalModule.DPT(GlobalModule.DPN - 1).FP1 + 10
                                     GlobalModule.DPT(GlobalModule.DPN).FP2 = AY
                                     GlobalModule.DPT(GlobalModule.DPN).FP3 = GlobalModule.DPT(GlobalModule.DPN).FP2 + 2 * Math.PI * (wk2 * 20 / AX)
+                                    If GlobalModule.DPT(GlobalModule.DPN).FP3 > 2 * Math.PI Then
+                                        GlobalModule.DPT(GlobalModule.DPN).FP3 = GlobalModule.DPT(GlobalModule.DPN).FP3 - 2 * Math.PI
+                                    End If
                             End Select
                         Case 3                                          '外半径の中央値から外側か内側の円弧
                             Select Case it
                                 Case "L"
                                     AX = wk2 * 20                               '半径の増加値
                                     ' Radial line at the end angle of the previous arc, from
-                                    ' radius BP inward to BP-AX. That arc's FP3 is not wrapped
-                                    ' into 0..2 pi.
+                                    ' radius BP inward to BP-AX.
                                     If GlobalModule.DPN > 0 Then
                                         GlobalModule.DPN = GlobalModule.DPN + 1
                                         GlobalModule.DPT(GlobalModule.DPN).FX1 = BP * Math.Cos(GlobalModule.DPT(GlobalModule.DPN - 1).FP3)

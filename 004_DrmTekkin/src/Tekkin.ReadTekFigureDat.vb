@@ -186,6 +186,9 @@ Partial Public Class Tekkin
                                     ' earlier "R" must have made DPT(DPN - 1) that circle, and the
                                     ' arc is drawn 10 outside it.
                                     DPT(DPN).FP3 = DPT(DPN).FP2 + Math.PI * 2 * (CutData * 20 / pLen)
+                                    If DPT(DPN).FP3 > Math.PI * 2 Then
+                                        DPT(DPN).FP3 = DPT(DPN).FP3 - Math.PI * 2
+                                    End If
                             End Select
 
                         Case 3 '仮線種別:Ｒ部
