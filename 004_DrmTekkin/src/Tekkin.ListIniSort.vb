@@ -263,7 +263,8 @@ Partial Public Class Tekkin
         rtmp = 0
         ' Each pass rereads the file from the start and takes only one symbol's rows, so groups
         ' come out in the order their symbols first appeared.
-        For i = 1 To sn
+        ' Rows without a symbol are taken in one last pass.
+        For i = 1 To sn + 1
             fn = FreeFile()
             FileOpen(fn, Path, OpenMode.Input)
 
@@ -273,7 +274,7 @@ Partial Public Class Tekkin
                 Input(fn, cr)
                 Input(fn, csyb)
 
-                If dwk(l) > 0 And csyb = rsyb(i) Then
+                If dwk(l) > 0 AndAlso If(i > sn, csyb = "", csyb = rsyb(i)) Then
                     rtmp = rtmp + 1
                     ' Padded to a fixed width: "5" becomes "5   ". A symbol longer than 2
                     ' characters keeps only its first 2.
