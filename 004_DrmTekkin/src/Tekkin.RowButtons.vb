@@ -434,8 +434,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                         ' With automatic decimals, Keta ends as the smallest whole power of ten
                         ' among the listed weights, or -1 if any weight is below 1. For weights
                         ' 3.2, 45 and 120, Keta is 0. Yukoketa uses it to size its padding.
-                        If Keta > Fix(Math.Log(CDbl(TekkinData(Cnt).Juryo)) / Math.Log(10)) Then
-                            Keta = Fix(Math.Log(CDbl(TekkinData(Cnt).Juryo)) / Math.Log(10))
+                        If Keta > Fix(Math.Log10(CDbl(TekkinData(Cnt).Juryo))) Then
+                            Keta = Fix(Math.Log10(CDbl(TekkinData(Cnt).Juryo)))
                         End If
                     End If
                 End If

@@ -475,7 +475,7 @@ Module UTLSUB
             If MaruSu > 0 Then
                 ' Fix of the base-10 logarithm is the number of integer digits minus one, so 123
                 ' gives 2.
-                koumoku = CShort(Fix(Math.Log(MaruSu) / Math.Log(10)))
+                koumoku = CShort(Fix(Math.Log10(MaruSu)))
             Else
                 ' An integer part of zero takes this branch and ends with RKeta 3. Every negative
                 ' value does too, because Fix keeps the sign.
@@ -527,7 +527,7 @@ Module UTLSUB
                 Dim OPtmp, Jtmp As Double
                 OPtmp = Fix(System.Math.Abs(Tmp) * (10 ^ (RKeta + 1))) / 10
                 Jtmp = OPtmp - Fix(OPtmp)
-                If Jtmp < 0.45 And Jtmp >= 0.55 Then
+                If Jtmp < 0.45 Or Jtmp >= 0.55 Then
                     OPtmp = OPtmp + 0.50001
                 End If
                 DRound = Math.Sign(Tmp) * Fix(OPtmp) / (10 ^ RKeta)
@@ -581,7 +581,7 @@ Module UTLSUB
     Public Function GetCommandLine(Optional ByRef MaxArgs As Object = Nothing) As Object
 
         Dim ArgArray() As Object
-        Dim CmdLine As Object = Nothing
+        Dim CmdLine As Object = Command()
         Dim Length, Index, CurrentChar, ArgCount As Object
         Dim InArg As Object
         ' When MaxArgs is omitted it becomes 10.
@@ -614,6 +614,7 @@ Module UTLSUB
         Next
         ' Shrinks the array to the arguments found, keeping slot 0.
         ReDim Preserve ArgArray(CInt(ArgCount))
+        GetCommandLine = ArgArray
     End Function
 
     '*****************************************************
@@ -897,6 +898,7 @@ Module UTLSUB
         ' endless but still reports only a hit on the side Myu points to.
         Myu = ArcTan(dx1, dy1) + PAI / 2   '直線１の角度を直行する角度に変換
         stat = LineToAngle(x1s, y1s, x1e, y1e, x2, y2, 0.0, Myu, x3, y3, 0)
+        If stat = 0 Then stat = LineToLine(x1s, y1s, x1e, y1e, x2, y2, x2 + System.Math.Cos(Myu), y2 + System.Math.Sin(Myu), x3, y3, 1)
         ' L3 is computed whatever the result, so it is the distance to the foot only when the
         ' return is -1.
         L3 = System.Math.Sqrt((x2 - x3) * (x2 - x3) + (y2 - y3) * (y2 - y3))

@@ -85,6 +85,7 @@ Public Class TekkinTests
    Public Sub GridEdit_RecomputesUnitAndTotalMass()
       Dim path As String = System.IO.Path.GetTempFileName()
       Dim frm As Tekkin = Open(True, path)
+      Dim keta As Integer = LKeta(3)
       Try
          SDWeight(19) = 2.25
          Dim grid As DataGridView = Member(frm, "TekkinGrid")
@@ -98,7 +99,18 @@ Public Class TekkinTests
          Assert.Equal(2.25, CDbl(sheet.GetValue(0, 5)))
          Assert.Equal(21.038, CDbl(sheet.GetValue(0, 6)), 3)
          Assert.Equal(420.76, CDbl(sheet.GetValue(0, 7)), 2)
+
+         ' With three significant digits, 20 × 50.03 = 1000.6 rounds to tens.
+         LKeta(3) = 4
+         SDWeight(22) = 5.3508
+         grid.CurrentCell = grid(2, 0)
+         grid.BeginEdit(True)
+         grid.EditingControl.Text = "22"
+         grid.EndEdit()
+         Application.DoEvents()
+         Assert.Equal(1000.0, CDbl(sheet.GetValue(0, 7)))
       Finally
+         LKeta(3) = keta
          frm.Dispose()
          File.Delete(path)
       End Try
