@@ -76,13 +76,14 @@ Public Class FileInc3D
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(FileInc3D))
 
             ' FileStreamオブジェクトの作成
-            Dim stream As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+            Using stream As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
 
             ' シリアル化し、XMLファイルに保存
             serializer.Serialize(stream, obj)
 
             ' ファイルを閉じる
             stream.Close()
+            End Using
 
         Catch ex As Exception
             Return False
@@ -105,7 +106,7 @@ Public Class FileInc3D
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(FileInc3D))
 
             ' FileStreamオブジェクトの作成
-            Dim stream As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
+            Using stream As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
 
             ' XMLファイルから読み込み、逆シリアル化する
             ' Convert
@@ -113,6 +114,7 @@ Public Class FileInc3D
 
             ' ファイルを閉じる
             stream.Close()
+            End Using
 
         Catch ex As Exception
             Return False
