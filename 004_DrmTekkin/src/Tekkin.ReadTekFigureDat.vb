@@ -435,14 +435,14 @@ Partial Public Class Tekkin
                     End If
                     ' The same test is applied at π, π/2 and 3π/2 for the left, top and bottom
                     ' extremes: the arc counts when it starts below that angle and either ends
-                    ' past it or wraps past 0.
-                    If DPT(i).FP2 < Math.PI And (DPT(i).FP3 > Math.PI Or DPT(i).FP3 < DPT(i).FP2) Then
+                    ' past it or wraps past 0, or when it wraps past 0 and ends past that angle.
+                    If (DPT(i).FP2 < Math.PI And (DPT(i).FP3 > Math.PI Or DPT(i).FP3 < DPT(i).FP2)) Or (DPT(i).FP3 < DPT(i).FP2 And DPT(i).FP3 > Math.PI) Then
                         ObjArea.Xmin = Math.Min(ObjArea.Xmin, DPT(i).FX1 - DPT(i).FP1)
                     End If
-                    If DPT(i).FP2 < Math.PI / 2 And (DPT(i).FP3 > Math.PI / 2 Or DPT(i).FP3 < DPT(i).FP2) Then
+                    If (DPT(i).FP2 < Math.PI / 2 And (DPT(i).FP3 > Math.PI / 2 Or DPT(i).FP3 < DPT(i).FP2)) Or (DPT(i).FP3 < DPT(i).FP2 And DPT(i).FP3 > Math.PI / 2) Then
                         ObjArea.Ymax = Math.Max(ObjArea.Ymax, DPT(i).FY1 + DPT(i).FP1)
                     End If
-                    If DPT(i).FP2 < Math.PI * 3 / 2 And (DPT(i).FP3 > Math.PI * 3 / 2 Or DPT(i).FP3 < DPT(i).FP2) Then  '--2014.03.04
+                    If (DPT(i).FP2 < Math.PI * 3 / 2 And (DPT(i).FP3 > Math.PI * 3 / 2 Or DPT(i).FP3 < DPT(i).FP2)) Or (DPT(i).FP3 < DPT(i).FP2 And DPT(i).FP3 > Math.PI * 3 / 2) Then  '--2014.03.04
                         ObjArea.Ymin = Math.Min(ObjArea.Ymin, DPT(i).FY1 - DPT(i).FP1)
                     End If
 

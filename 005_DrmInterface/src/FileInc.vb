@@ -582,14 +582,14 @@ Public Class FileInc
                If X1ITI > X2ITI Then
                   yuukoumaxX(sw_OBJ) = System.Math.Max(yuukoumaxX(sw_OBJ), PrmDrwTbl(J).Prm1 + PrmDrwTbl(J).Prm3)
                End If
-               If X1ITI < PAI And (X2ITI > PAI Or X2ITI < X1ITI) Then
+               If (X1ITI < PAI And (X2ITI > PAI Or X2ITI < X1ITI)) Or (X2ITI < X1ITI And X2ITI > PAI) Then
                   yuukouminX(sw_OBJ) = System.Math.Min(yuukouminX(sw_OBJ), PrmDrwTbl(J).Prm1 - PrmDrwTbl(J).Prm3)
                End If
 
-               If X1ITI < PAI / 2 And (X2ITI > PAI / 2 Or X2ITI < X1ITI) Then
+               If (X1ITI < PAI / 2 And (X2ITI > PAI / 2 Or X2ITI < X1ITI)) Or (X2ITI < X1ITI And X2ITI > PAI / 2) Then
                   yuukoumaxY(sw_OBJ) = System.Math.Max(yuukoumaxY(sw_OBJ), PrmDrwTbl(J).Prm2 + PrmDrwTbl(J).Prm3)
                End If
-               If X1ITI < PAI * 3 / 2 And (X2ITI > PAI * 3 / 2 Or X2ITI < X1ITI) Then
+               If (X1ITI < PAI * 3 / 2 And (X2ITI > PAI * 3 / 2 Or X2ITI < X1ITI)) Or (X2ITI < X1ITI And X2ITI > PAI * 3 / 2) Then
                   yuukouminY(sw_OBJ) = System.Math.Min(yuukouminY(sw_OBJ), PrmDrwTbl(J).Prm2 - PrmDrwTbl(J).Prm3)
                End If
                Y1ITI = PrmDrwTbl(J).Prm1 + PrmDrwTbl(J).Prm3 * System.Math.Cos(X1ITI)

@@ -75,6 +75,13 @@ Public Class FileIncTests
       Assert.Equal(305.0, f.LyJOUHOUTbl(1).YuukouMaxX)
       Assert.Equal(105.0, f.LyJOUHOUTbl(1).YuukouMaxY)
       Assert.Equal(0.0, f.LyJOUHOUTbl(1).YuukouMinX)
+
+      ' The arc moved to (0,100) runs from 7π/4 through 0 on to 3π/4, so it passes its top at π/2.
+      f.PrmDrwTbl(2).Prm2 = 100
+      f.PrmDrwTbl(2).Prm4 = 7 * Math.PI / 4
+      f.PrmDrwTbl(2).Prm5 = Math.PI
+      f.YuukouSet()
+      Assert.Equal(110.0, f.LyJOUHOUTbl(0).YuukouMaxY)
    End Sub
 
    <Fact>
