@@ -355,13 +355,13 @@ Public Class LayerInfo
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(LayerInfo))
 
             ' FileStreamオブジェクトの作成
-            Dim stream As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+            Using stream As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
 
             ' シリアル化し、XMLファイルに保存
             serializer.Serialize(stream, Me)
 
             ' ファイルを閉じる
-            stream.Close()
+            End Using
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -383,7 +383,7 @@ Public Class LayerInfo
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(LayerInfo))
 
             ' FileStreamオブジェクトの作成
-            Dim stream As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
+            Using stream As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
 
             ' XMLファイルから読み込み、逆シリアル化する
             ' Convert
@@ -401,7 +401,7 @@ Public Class LayerInfo
 
 
             ' ファイルを閉じる
-            stream.Close()
+            End Using
 
         Catch ex As Exception
             FileLoad = False
