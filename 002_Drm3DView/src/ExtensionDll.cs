@@ -27,17 +27,17 @@ namespace Drm3DView
         public string HelpFile;
 
         /// <summary>
-        /// Returns false on any failure and leaves obj as it was; the stream stays open if
-        /// deserializing throws.
+        /// Returns false on any failure and leaves obj as it was.
         /// </summary>
         static public bool FileLoad(string filePath, ref ExtensionDll obj)
         {
             try
             {
                 XmlSerializer xmlSerial = new XmlSerializer(typeof(ExtensionDll));
-                FileStream fs = new FileStream(filePath, FileMode.Open);
-                obj = (ExtensionDll)xmlSerial.Deserialize(fs);
-                fs.Close();
+                using (FileStream fs = new FileStream(filePath, FileMode.Open))
+                {
+                    obj = (ExtensionDll)xmlSerial.Deserialize(fs);
+                }
             }
             catch (Exception)
             {

@@ -142,9 +142,10 @@ namespace Drm3DView
 				System.Xml.Serialization.XmlSerializer serializer = new System.Xml.Serialization.XmlSerializer(typeof(GlSceneInfo));
 				// FileMode.Create truncates an existing file, so a failed serialize can leave a
 				// partial file behind.
-				FileStream fileStream = new FileStream(filePath, FileMode.Create);
-				serializer.Serialize(fileStream, this);
-				fileStream.Close();
+				using (FileStream fileStream = new FileStream(filePath, FileMode.Create))
+				{
+					serializer.Serialize(fileStream, this);
+				}
 			}
 			catch (Exception ex)
 			{
@@ -165,13 +166,16 @@ namespace Drm3DView
 			try
 			{
 				System.Xml.Serialization.XmlSerializer serializer = new System.Xml.Serialization.XmlSerializer(typeof(GlSceneInfo));
-				FileStream fileStream = new FileStream(filePath, FileMode.Open);
 				XmlReaderSettings readerSettings = new XmlReaderSettings();
 				readerSettings.DtdProcessing = DtdProcessing.Prohibit;
 				readerSettings.XmlResolver = null;
 				// The reader forbids DTDs and has no resolver, so a loaded scene file cannot pull
 				// in external entities or other files.
-				GlSceneInfo sceneInfo = (GlSceneInfo)serializer.Deserialize(XmlReader.Create(fileStream, readerSettings));
+				GlSceneInfo sceneInfo;
+				using (FileStream fileStream = new FileStream(filePath, FileMode.Open))
+				{
+					sceneInfo = (GlSceneInfo)serializer.Deserialize(XmlReader.Create(fileStream, readerSettings));
+				}
 
 				// Fields are copied one by one into this instance instead of swapping the object,
 				// so holders of this GlSceneInfo see the new values; lstCylinderColor is left
@@ -187,8 +191,6 @@ namespace Drm3DView
 				// The loaded list replaces the current one by reference; a file with no points of
 				// view element yields an empty list from the serializer rather than null.
 				lstPointOfView = sceneInfo.lstPointOfView;
-
-				fileStream.Close();
 			}
 			catch (System.Exception)
 			{
@@ -211,9 +213,10 @@ namespace Drm3DView
 			try
 			{
 				System.Xml.Serialization.XmlSerializer serializer = new System.Xml.Serialization.XmlSerializer(typeof(List<PointOfView>));
-				FileStream fileStream = new FileStream(filePath, FileMode.Create);
-				serializer.Serialize(fileStream, lstPointOfView);
-				fileStream.Close();
+				using (FileStream fileStream = new FileStream(filePath, FileMode.Create))
+				{
+					serializer.Serialize(fileStream, lstPointOfView);
+				}
 			}
 			catch (Exception ex)
 			{
@@ -233,13 +236,15 @@ namespace Drm3DView
 			try
 			{
 				System.Xml.Serialization.XmlSerializer serializer = new System.Xml.Serialization.XmlSerializer(typeof(List<PointOfView>));
-				FileStream fileStream = new FileStream(filePath, FileMode.Open);
 				XmlReaderSettings readerSettings = new XmlReaderSettings();
 				readerSettings.DtdProcessing = DtdProcessing.Prohibit;
 				readerSettings.XmlResolver = null;
-				List<PointOfView> Lov= (List<PointOfView>)serializer.Deserialize(XmlReader.Create(fileStream, readerSettings));
+				List<PointOfView> Lov;
+				using (FileStream fileStream = new FileStream(filePath, FileMode.Open))
+				{
+					Lov = (List<PointOfView>)serializer.Deserialize(XmlReader.Create(fileStream, readerSettings));
+				}
 				lstPointOfView = Lov;
-				fileStream.Close();
 			}
 			catch (System.Exception)
 			{
