@@ -51,7 +51,6 @@ Public Class ExtensionDll
             ' XMLファイルから読み込み、逆シリアル化する
             obj = CType(serializer.Deserialize(fs), ExtensionDll)
 
-            fs.Close()
             End Using
 
         Catch ex As Exception

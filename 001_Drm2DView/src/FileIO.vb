@@ -29,7 +29,6 @@ Public Class FileIO
             ' シリアル化し、XMLファイルに保存する
             serializer.Serialize(fs, Me)
             ' 閉じる
-            fs.Close()
             End Using
 
         Catch ex As Exception
@@ -63,7 +62,6 @@ Public Class FileIO
             Me.m_nKouzouFileInc = obj.m_nKouzouFileInc
             Me.m_nHaikinFileInc = obj.m_nHaikinFileInc
 
-            fs.Close()
             End Using
 
         Catch ex As Exception

@@ -193,7 +193,6 @@ Module GlobalModule
             ' シリアル化し、XMLファイルに保存する
             serializer.Serialize(fs, g_nInputBaseData)
             ' 閉じる
-            fs.Close()
             End Using
 
         Catch ex As Exception
@@ -221,7 +220,6 @@ Module GlobalModule
             filePath, System.IO.FileMode.Open)
             ' XMLファイルから読み込み、逆シリアル化する
             g_nInputBaseData = CType(serializer.Deserialize(fs), DrmInterface.InputBaseData)
-            fs.Close()
             End Using
 
         Catch ex As Exception

@@ -102,7 +102,6 @@ Public Class IniProfile
             Dim xs As New XmlSerializer(GetType(IniProfile))
             Using Fs As New FileStream(filePath, FileMode.Create)
                 xs.Serialize(Fs, obj)
-                Fs.Close()
             End Using
         Catch ex As Exception
             Return False
@@ -120,7 +119,6 @@ Public Class IniProfile
             Using Fs As New FileStream(filePath, FileMode.Open)
                 ' obj is replaced only on success; on any error it is left unchanged.
                 obj = CType(xs.Deserialize(Fs), IniProfile)
-                Fs.Close()
             End Using
         Catch ex As Exception
             Return False

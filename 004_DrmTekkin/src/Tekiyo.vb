@@ -40,7 +40,6 @@ Public Class Tekiyo
             Dim xmlserializer As New System.Xml.Serialization.XmlSerializer(GetType(Tekiyo))
             Using fs1 As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
                 obj = CType(xmlserializer.Deserialize(fs1), Tekiyo)
-                fs1.Close()
             End Using
         Catch ex As Exception
             Return False

@@ -82,7 +82,6 @@ Public Class FileInc3D
             serializer.Serialize(stream, obj)
 
             ' ファイルを閉じる
-            stream.Close()
             End Using
 
         Catch ex As Exception
@@ -113,7 +112,6 @@ Public Class FileInc3D
             obj = DirectCast(serializer.Deserialize(stream), FileInc3D)
 
             ' ファイルを閉じる
-            stream.Close()
             End Using
 
         Catch ex As Exception
