@@ -372,9 +372,14 @@ Public Class PrtPreview
                 ps.PaperSize = New Printing.PaperSize(paper.PaperName, m_nPrintInfo.nWidth, m_nPrintInfo.nHeight)
                 ps.Landscape = False
             End If
+            ' The printout starts at page 1 whatever page is shown; the shown page comes back after it.
+            m_iCurPageNumBack = m_iCurPageNum
+            m_iCurPageNum = 1
             PreviewCtrl.Document.Print()
             ps.PaperSize = paper
             ps.Landscape = bLandscape
+            ' The range is for this printout only, so the preview renders every page again.
+            PreviewCtrl.Document.PrinterSettings.PrintRange = Printing.PrintRange.AllPages
         End If
 
         dlg.Dispose()

@@ -608,10 +608,8 @@ namespace Drm3DView
                 if (m_drawMode == PolygonDrawMode.Transparent)
                 {
                     Matrix4 mat = Matrix4.Identity;
+                    // The modelview read here already holds this object's model matrix.
                     GL.GetFloat(GetPName.ModelviewMatrix, out mat);
-                    // The modelview read here is taken after this object's model matrix was
-                    // already multiplied in, so that matrix is applied twice.
-                    mat *= this.m_matModel;
                     List<float> listLength = new List<float>();
                     foreach (FileInc3D.T_PolygonInfo pol in m_objectInfo.Polygon)
                     {

@@ -101,7 +101,7 @@ Partial Public Class SxfOutput
             If DrwTbl3.Layer = 15 AndAlso DrwTbl3.DataElm = 2 AndAlso DrwTbl3.ObjName <= Me.FileInc.KanriTbl.Count Then
                 Dim PageNo As Short = Me.FileInc.KanriTbl(DrwTbl3.ObjName - 1).PageNo
                 Dim Idx As Short = PageNo - 1
-                If Idx < 36 Then
+                If Idx >= 0 And Idx < 36 Then
                     If String.IsNullOrEmpty(Me.TitleNames(Idx)) Then
                         Me.TitleNames(Idx) = DrwTbl3.MojiRETU
                     Else

@@ -1159,20 +1159,20 @@ Public Class SxfWrapper : Implements IDisposable
         Public layer As Integer ' レイヤ
         <MarshalAs(UnmanagedType.I4)>
         Public hatch_number As Integer ' ハッチング種類数
-        <MarshalAs(UnmanagedType.LPArray, arraysubtype:=UnmanagedType.I4, sizeconst:=4)>
+        <MarshalAs(UnmanagedType.ByValArray, arraysubtype:=UnmanagedType.I4, sizeconst:=4)>
         Public hatch_color() As Integer ' ハッチング色指定
-        <MarshalAs(UnmanagedType.LPArray, arraysubtype:=UnmanagedType.I4, sizeconst:=4)>
+        <MarshalAs(UnmanagedType.ByValArray, arraysubtype:=UnmanagedType.I4, sizeconst:=4)>
         Public hatch_type() As Integer ' ハッチング線種指定
-        <MarshalAs(UnmanagedType.LPArray, arraysubtype:=UnmanagedType.I4, sizeconst:=4)>
+        <MarshalAs(UnmanagedType.ByValArray, arraysubtype:=UnmanagedType.I4, sizeconst:=4)>
         Public hatch_line_width() As Integer ' ハッチング線幅
-        <MarshalAs(UnmanagedType.LPArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
-        Public hatch_start_x() As Integer ' ハッチング始点Ｘ座標
-        <MarshalAs(UnmanagedType.LPArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
-        Public hatch_start_y() As Integer ' ハッチング始点Ｙ座標
-        <MarshalAs(UnmanagedType.LPArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
-        Public hatch_spacing() As Integer ' ハッチング間隔
-        <MarshalAs(UnmanagedType.LPArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
-        Public hatch_angle() As Integer ' ハッチング回転角
+        <MarshalAs(UnmanagedType.ByValArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
+        Public hatch_start_x() As Double ' ハッチング始点Ｘ座標
+        <MarshalAs(UnmanagedType.ByValArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
+        Public hatch_start_y() As Double ' ハッチング始点Ｙ座標
+        <MarshalAs(UnmanagedType.ByValArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
+        Public hatch_spacing() As Double ' ハッチング間隔
+        <MarshalAs(UnmanagedType.ByValArray, arraysubtype:=UnmanagedType.R8, sizeconst:=4)>
+        Public hatch_angle() As Double ' ハッチング回転角
         <MarshalAs(UnmanagedType.I4)>
         Public out_id As Integer ' 塗りつぶし領域外形部品インデックス[-]
         <MarshalAs(UnmanagedType.I4)>
@@ -1190,23 +1190,23 @@ Public Class SxfWrapper : Implements IDisposable
         <MarshalAs(UnmanagedType.I4)>
         Public hatch_color As Integer ' ハッチング色指定
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_x As Integer ' パターンの基準点Ｘ座標[図面座標系]
+        Public hatch_pattern_x As Double ' パターンの基準点Ｘ座標[図面座標系]
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_y As Integer ' パターンの基準点Ｙ座標[図面座標系]
+        Public hatch_pattern_y As Double ' パターンの基準点Ｙ座標[図面座標系]
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_vector1 As Integer ' パターンの繰り返しベクトル１[図面座標系]
+        Public hatch_pattern_vector1 As Double ' パターンの繰り返しベクトル１[図面座標系]
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_vector1_angle As Integer ' パターンの繰り返しベクトル１の角度
+        Public hatch_pattern_vector1_angle As Double ' パターンの繰り返しベクトル１の角度
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_vector2 As Integer ' パターンの繰り返しベクトル２[図面座標系]
+        Public hatch_pattern_vector2 As Double ' パターンの繰り返しベクトル２[図面座標系]
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_vector2_angle As Integer ' パターンの繰り返しベクトル２の角度
+        Public hatch_pattern_vector2_angle As Double ' パターンの繰り返しベクトル２の角度
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_scale_x As Integer ' パターンのＸ方向拡大・縮小率
+        Public hatch_pattern_scale_x As Double ' パターンのＸ方向拡大・縮小率
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_scale_y As Integer ' パターンのＹ方向拡大・縮小率
+        Public hatch_pattern_scale_y As Double ' パターンのＹ方向拡大・縮小率
         <MarshalAs(UnmanagedType.R8)>
-        Public hatch_pattern_angle As Integer ' 回転角
+        Public hatch_pattern_angle As Double ' 回転角
         <MarshalAs(UnmanagedType.I4)>
         Public out_id As Integer ' 塗りつぶし領域外形部品インデックス[-]
         <MarshalAs(UnmanagedType.I4)>

@@ -458,8 +458,10 @@ Partial Public Class Tekkin
             LPos.y = MPos.y - (ListHakiW + ListLineH) * VSC
 
             ' EPos.y is the top of the column separators. It starts at the table top, and a
-            ' blank work-file line moves it down to the current row.
+            ' blank work-file line moves it down to the current row. SPos.y starts at the header's
+            ' bottom, for a subtotal that comes before any data row of this table.
             EPos.y = MPos.y
+            SPos.y = MPos.y - ListHakiW * VSC
 
             For J = 1 To MAV1
                 If EOF(Lng) Then
@@ -472,7 +474,7 @@ Partial Public Class Tekkin
                     ' A subtotal row has no separators of its own. It closes the separators
                     ' above it, down to the last data row.
                     If Mid(sBuf, 9, 2) = "小計" Then
-                        EPos.x = LPos.x
+                        EPos.x = MPos.x
                         For K = 1 To 7
                             EPos.x = EPos.x + ListD(1, K).HWIT * VSC
                             SPos.x = EPos.x

@@ -181,7 +181,8 @@ Partial Public Class Tekkin
         CopySheetToWkTbl()
         TekBango = CShort(TekkinGridSheet.ActiveRowIndex)
         ' Rows with no bar number, or a number of 9000 or more, cannot be varied.
-        If (WkTekTbl(TekBango).TekkinBango = 0) Or (WkTekTbl(TekBango).TekkinBango >= 9000) Then
+        ' A row at or below the first row without a symbol is not in WkTekTbl and cannot be varied either.
+        If TekBango >= WkTekTbl.Count OrElse ((WkTekTbl(TekBango).TekkinBango = 0) Or (WkTekTbl(TekBango).TekkinBango >= 9000)) Then
             MsgBox("この行には、鉄筋数量が入力されていません。", vbExclamation + vbOKOnly)
             Exit Sub
         End If
@@ -251,7 +252,7 @@ Partial Public Class Tekkin
         FNo = FreeFile()
         FlgRec = False
         Dim target As String = "[" & key1 & "]"
-        Dim NextSect As String = "[*]"
+        Dim NextSect As String = "[[]*]"
         Dim k2 As String = key2 & "=*"
 
         ' Returns 0 and leaves outbuff unchanged when the section or key is not found. Otherwise
@@ -363,10 +364,8 @@ Partial Public Class Tekkin
                 tekkinKei2 = CType(TekkinGridSheet.Cells(row2, 0).Value, Integer)
                 If tekkinKei1 = tekkinKei2 Then
                     System.Windows.Forms.MessageBox.Show(String.Format("鉄筋属性が重複しています。（{0}行目と{1}行目）", row1 + 1, row2 + 1), "エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
-                    ' Pushing both counters past the end leaves both loops after the first
-                    ' duplicate is reported.
-                    row1 = TekkinGridSheet.RowCount
-                    row2 = TekkinGridSheet.RowCount
+                    ' Nothing is saved while two rows share a bar number; the first pair is reported.
+                    Exit Sub
                 End If
             Next row2
         Next row1

@@ -7,8 +7,8 @@ Partial Public Class Tekkin
 
     ''' <summary>
     ''' KeyCode uses the Windows key codes for Delete (46), Insert (45) and Home (36), which here
-    ''' mean delete, insert blank rows and clear. The range runs from AnchorRow to LeadRow, so the
-    ''' count assumes the anchor is at or above the lead row.
+    ''' mean delete, insert blank rows and clear. The range runs from the upper to the lower of
+    ''' AnchorRow and LeadRow, whichever way the rows were selected.
     ''' </summary>
     Public Sub GridReset(ByRef GridName As FarPoint.Win.Spread.SheetView, ByVal GridType As Integer, ByVal Index As Integer, _
 ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
@@ -24,8 +24,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
 
         Start1 = GridName.ActiveRowIndex
         End1 = Start1
-        Start1 = GridName.Models.Selection.AnchorRow
-        End1 = GridName.Models.Selection.LeadRow
+        Start1 = Math.Min(GridName.Models.Selection.AnchorRow, GridName.Models.Selection.LeadRow)
+        End1 = Math.Max(GridName.Models.Selection.AnchorRow, GridName.Models.Selection.LeadRow)
 
         File = TmpPath & "clip" & ".xml"
         ClipBoard.FileLoad(File, ClipData)
@@ -94,8 +94,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                     col = Hyo.ColumnCount
                     Start1 = Hyo.ActiveRowIndex
                     End1 = Start1
-                    Start1 = Hyo.Models.Selection.AnchorRow
-                    End1 = Hyo.Models.Selection.LeadRow
+                    Start1 = Math.Min(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
+                    End1 = Math.Max(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
                     For i = Start1 To End1
                         TekkinLine = New ClipBoard.T_TekkinLine
                         For j = 1 To col
@@ -109,8 +109,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
 
                     Start1 = Hyo.ActiveRowIndex
                     End1 = Start1
-                    Start1 = Hyo.Models.Selection.AnchorRow
-                    End1 = Hyo.Models.Selection.LeadRow
+                    Start1 = Math.Min(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
+                    End1 = Math.Max(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
                     For i = Start1 To End1
                         HenkaLine = New ClipBoard.T_HenkaLine
                         For j = 1 To LSCols
@@ -128,8 +128,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                     col = Hyo.ColumnCount
                     Start1 = Hyo.ActiveRowIndex
                     End1 = Start1
-                    Start1 = Hyo.Models.Selection.AnchorRow
-                    End1 = Hyo.Models.Selection.LeadRow
+                    Start1 = Math.Min(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
+                    End1 = Math.Max(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
                     cnt1 = 0
                     ' Selected rows are filled in order from the clipboard lines, stopping when
                     ' the lines run out. With 3 lines copied and 5 rows selected, the last 2 rows
@@ -171,8 +171,8 @@ ByRef GridDisp As Short, ByRef KeyCode As Short, ByRef Shift As Short)
                 Else
                     Start1 = Hyo.ActiveRowIndex
                     End1 = Start1
-                    Start1 = Hyo.Models.Selection.AnchorRow
-                    End1 = Hyo.Models.Selection.LeadRow
+                    Start1 = Math.Min(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
+                    End1 = Math.Max(Hyo.Models.Selection.AnchorRow, Hyo.Models.Selection.LeadRow)
                     cnt2 = 0
                     For i = Start1 To End1
                         If cnt2 >= ClipData2.HenkaClip.Count Then

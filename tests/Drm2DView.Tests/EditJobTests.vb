@@ -258,24 +258,45 @@ Public Class EditJobTests
             ' default printer (CUPS PDF from stubs/print-setup.sh, files in ~/PDF), all upright.
             Assert.True(w.ToolBar.HaikinDrw())
             Dim dir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-            Dim before = If(Directory.Exists(dir), Directory.GetFiles(dir), {})
             Dim preview As New PrtPreview()
             preview.SetDrawProc(w.Main.GetLayoutFormHaikin().GetDrawProc())
             preview.Show()
             preview.Refresh()
-            MainWindow.WithDialog(Of Form)(Sub() MainWindow.CallOn(preview, "btPrint_Click", Nothing, EventArgs.Empty),
-                                           Sub(dlg) dlg.AcceptButton.PerformClick(),
-                                           Function(f) f.Modal AndAlso f.AcceptButton IsNot Nothing)
+            Dim print = Function(range As String)
+                           Dim before = If(Directory.Exists(dir), Directory.GetFiles(dir), {})
+                           MainWindow.WithDialog(Of Form)(Sub() MainWindow.CallOn(preview, "btPrint_Click", Nothing, EventArgs.Empty),
+                                                          Sub(dlg)
+                                                             If range IsNot Nothing Then
+                                                                Dim box = dlg.Controls.OfType(Of GroupBox)().Single(Function(c) c.Text = "Print range")
+                                                                box.Controls.OfType(Of RadioButton)().Single(Function(c) c.Text = "Pa&ges").Checked = True
+                                                                Dim pages = box.Controls.OfType(Of TextBox)().ToList()
+                                                                pages(0).Text = range.Split("-"c)(0)
+                                                                pages(1).Text = range.Split("-"c)(1)
+                                                             End If
+                                                             dlg.AcceptButton.PerformClick()
+                                                          End Sub,
+                                                          Function(f) f.Modal AndAlso f.AcceptButton IsNot Nothing)
+                           Dim pdf As String = ""
+                           For i As Integer = 1 To 600
+                              Dim found = If(Directory.Exists(dir), Directory.GetFiles(dir, "*.pdf").Except(before).FirstOrDefault(), Nothing)
+                              If found IsNot Nothing Then pdf = File.ReadAllText(found, Text.Encoding.ASCII)
+                              If pdf.TrimEnd().EndsWith("%%EOF") Then Exit For
+                              Threading.Thread.Sleep(100)
+                           Next
+                           Return pdf
+                        End Function
+            Dim all = print(Nothing)
+            Assert.Equal(36, Text.RegularExpressions.Regex.Matches(all, "/Type\s*/Page\b").Count)
+            Assert.DoesNotContain("/Rotate 90", all)
+            ' A page range prints those pages; the preview renders every page again afterwards.
+            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(print("2-3"), "/Type\s*/Page\b").Count)
+            Dim doc = CType(MainWindow.Part(preview, "PreviewCtrl"), PrintPreviewControl).Document
+            Dim render As New Printing.PreviewPrintController
+            doc.PrintController = render
+            MainWindow.CallOn(preview, "InvalidatePreview")
+            doc.Print()
+            Assert.Equal(36, render.GetPreviewPageInfo().Length)
             preview.Close()
-            Dim pdf As String = ""
-            For i As Integer = 1 To 600
-               Dim found = If(Directory.Exists(dir), Directory.GetFiles(dir, "*.pdf").Except(before).FirstOrDefault(), Nothing)
-               If found IsNot Nothing Then pdf = File.ReadAllText(found, Text.Encoding.ASCII)
-               If pdf.TrimEnd().EndsWith("%%EOF") Then Exit For
-               Threading.Thread.Sleep(100)
-            Next
-            Assert.Equal(36, Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b").Count)
-            Assert.DoesNotContain("/Rotate 90", pdf)
          End Sub)
    End Sub
 

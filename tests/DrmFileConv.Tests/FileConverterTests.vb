@@ -110,8 +110,12 @@ Public Class FileConverterTests
 
    <Fact>
    Public Sub SxfExportWritesSfcAndP21ThroughTheLibrary()
+      ' A frame title on an object without a page (0) is no page's title.
+      Dim data = Drawing()
+      data.KanriTbl.Add(New FileInc.T_KanriTbl With {.ObjName = "3", .PageNo = 0})
+      data.PrmDrwTbl.Add(New FileInc.T_PrmDrwTbl3 With {.ObjName = 3, .DataElm = 2, .Layer = 15, .MojiRETU = "T"})
       Dim driver As New DialogDriver
-      driver.Run(FileConverter.TypeSxf, Drawing(),
+      driver.Run(FileConverter.TypeSxf, data,
          Sub(dlg)
             Dim pathText = DialogDriver.Find(Of TextBox)(dlg, "PathText")
             pathText.Text = Path.Combine(Dir, "plan.sfc")

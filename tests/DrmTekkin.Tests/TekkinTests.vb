@@ -355,6 +355,10 @@ Public Class TekkinTests
          sheet.SetValue(1, 0, 1)
          Dim captions As List(Of String) = Answer(DialogResult.No, 2)
          Click(frm, "OKButton_Click")
+         ' Nothing goes on while two rows share a number; once the row is mended, OK asks on.
+         Assert.Equal({"エラー"}, captions)
+         sheet.SetValue(1, 0, 2)
+         Click(frm, "OKButton_Click")
          Assert.Equal({"エラー", "確認"}, captions)
       Finally
          frm.Dispose()
@@ -526,14 +530,16 @@ Public Class TekkinTests
    End Sub
 
    <Fact>
-   Public Sub HenkaButton_RefusesBarNumbers0And9000()
+   Public Sub HenkaButton_RefusesBarNumbers0And9000AndRowsPastTheTable()
       Dim path As String = System.IO.Path.GetTempFileName()
       Dim frm As Tekkin = Open(True, path)
       Try
          Dim sheet As FarPoint.Win.Spread.SheetView = Member(frm, "TekkinGridSheet")
          sheet.SetActiveCell(0, 1)
-         For Each number As Integer In {0, 9000}
+         For Each number As Integer In {0, 9000, 1}
             sheet.SetValue(0, 0, number)
+            ' Number 1 is good, but a first row without a symbol ends the table above row 1.
+            If number = 1 Then sheet.SetActiveCell(1, 1) : sheet.SetValue(0, 1, "")
             ' The warning is answered; a dialog of any other kind would be a Henka that opened.
             Dim shown As String = ""
             Dim t As New Timer With {.Interval = 200}
