@@ -184,6 +184,28 @@ namespace Drm3DView.Tests
         }
 
         [Fact]
+        public void TransparentWallFacesAreDrawnFarthestFirst()
+        {
+            int first = -1;
+            RunMain(new[] { extDll, WriteTempFileInc3D() }, scene =>
+            {
+                // A second face 1 behind the wall's, then the wall turned half round: that face
+                // now lies in front, so the wall's own face is drawn first.
+                GlObject wall = Field<List<GlObject>>(scene, "m_lstObject")[0];
+                FileInc3D.T_ObjectInfo info = wall.ObjectInfo;
+                info.Vertex.AddRange(new[] { new Vector3(-2, 0, -1), new Vector3(2, 0, -1), new Vector3(2, 3, -1), new Vector3(-2, 3, -1) });
+                FileInc3D.T_PolygonInfo back = new FileInc3D.T_PolygonInfo();
+                back.Initialize();
+                for (int i = 4; i < 8; i++) back.Add(i, 0, i - 4);
+                info.Polygon.Add(back);
+                wall.Rotation = Quaternion.FromAxisAngle(Vector3.UnitY, MathHelper.Pi);
+                scene.DrawScene();
+                first = info.Polygon[0].V[0];
+            });
+            Assert.Equal(0, first);
+        }
+
+        [Fact]
         public void ViewPointIsSavedAndRestored()
         {
             List<PointOfView> pov = null;

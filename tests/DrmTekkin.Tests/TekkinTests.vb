@@ -148,6 +148,31 @@ Public Class TekkinTests
    End Sub
 
    <Fact>
+   Public Sub OK_DrawsTheColumnEdgesUnderAHeaderThatASubtotalFollows()
+      Dim path As String = System.IO.Path.GetTempFileName()
+      Dim frm As Tekkin = Open(True, path)
+      Dim height As Integer = ListH(1, 1)
+      Try
+         ' Four rows a table: S1, its subtotal, a blank row and H1; the second table starts with
+         ' H1's subtotal.
+         ListH(1, 1) = ListH(1, 2) + 4 * ListH(1, 3)
+         Answer(DialogResult.Yes)
+         Click(frm, "OKButton_Click")
+
+         Dim saved As New FileInc
+         Assert.True(FileInc.FileLoad(path, saved))
+         Dim lines = saved.PrmDrwTbl.Where(Function(p) p.ObjName = 1 And p.DataElm = 11).ToList()
+         Dim rows = lines.Where(Function(p) p.Prm2 = p.Prm4).Select(Function(p) p.Prm2).Distinct().OrderByDescending(Function(y) y).ToList()
+         ' The column edges 1 to 7 of the second table's header, from its top to its bottom.
+         Assert.Equal(7, lines.Where(Function(p) p.Prm1 = p.Prm3 And Math.Max(p.Prm2, p.Prm4) = rows(0) And Math.Min(p.Prm2, p.Prm4) = rows(1)).Count())
+      Finally
+         ListH(1, 1) = height
+         frm.Dispose()
+         File.Delete(path)
+      End Try
+   End Sub
+
+   <Fact>
    Public Sub CopyAndPasteRow_TakeTheWholeRow()
       Dim path As String = System.IO.Path.GetTempFileName()
       Dim frm As Tekkin = Open(True, path)
