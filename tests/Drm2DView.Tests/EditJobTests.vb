@@ -262,7 +262,7 @@ Public Class EditJobTests
             preview.SetDrawProc(w.Main.GetLayoutFormHaikin().GetDrawProc())
             preview.Show()
             preview.Refresh()
-            Dim print = Function(range As String)
+            Dim print = Function(range As String())
                            Dim before = If(Directory.Exists(dir), Directory.GetFiles(dir), {})
                            MainWindow.WithDialog(Of Form)(Sub() MainWindow.CallOn(preview, "btPrint_Click", Nothing, EventArgs.Empty),
                                                           Sub(dlg)
@@ -270,8 +270,8 @@ Public Class EditJobTests
                                                                 Dim box = dlg.Controls.OfType(Of GroupBox)().Single(Function(c) c.Text = "Print range")
                                                                 box.Controls.OfType(Of RadioButton)().Single(Function(c) c.Text = "Pa&ges").Checked = True
                                                                 Dim pages = box.Controls.OfType(Of TextBox)().ToList()
-                                                                pages(0).Text = range.Split("-"c)(0)
-                                                                pages(1).Text = range.Split("-"c)(1)
+                                                                pages(0).Text = range(0)
+                                                                pages(1).Text = range(1)
                                                              End If
                                                              dlg.AcceptButton.PerformClick()
                                                           End Sub,
@@ -289,7 +289,7 @@ Public Class EditJobTests
             Assert.Equal(36, Text.RegularExpressions.Regex.Matches(all, "/Type\s*/Page\b").Count)
             Assert.DoesNotContain("/Rotate 90", all)
             ' A page range prints those pages; the preview renders every page again afterwards.
-            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(print("2-3"), "/Type\s*/Page\b").Count)
+            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(print({"2", "3"}), "/Type\s*/Page\b").Count)
             Dim doc = CType(MainWindow.Part(preview, "PreviewCtrl"), PrintPreviewControl).Document
             Dim render As New Printing.PreviewPrintController
             doc.PrintController = render
